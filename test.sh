@@ -1,0 +1,10 @@
+#!/bin/bash
+# Builds everything and runs the tests (tests/) under Mono against the database h0322ws_test.
+# Needs a display: run it as `xvfb-run -a ./test.sh` where there is none.
+set -e
+cd "$(dirname "$0")"
+db/load.sh h0322ws_test
+dotnet build H0322WS.sln
+cd tests/bin/Debug/net48
+export LANG=ja_JP.UTF-8 MONO_IOMAP=all
+mono xunit.console.exe H0322WS.Tests.dll -parallel none
