@@ -5,7 +5,7 @@ Imports Oracle.DataAccess.Client
 Namespace clsCommDB
 
     ''' <summary>
-    ''' 共通DBクラス (SKELETON: signatures only; the data-library part 1 work fills the bodies)
+    ''' 共通DBクラス: 共通設定ファイル、接続、システム日付、伝票採番、ログ
     ''' </summary>
     Public Class mclsCommDB
 
@@ -62,32 +62,111 @@ Namespace clsCommDB
             mcnnMate = New OracleConnection()
         End Sub
 
+        ''' <summary>共通設定ファイル (mstrPATH の INI/Common.xml, UTF-8)</summary>
+        Private ReadOnly Property pstrIniFile As String
+            Get
+                Return IO.Path.Combine(mstrPATH, "INI", "Common.xml")
+            End Get
+        End Property
+
+        ''' <summary>共通設定ファイルを Xml初期設定 へ読む。読めなければ False</summary>
         Public Function pfc共通開始(ByVal objArg As Object) As Boolean
-            Throw New NotImplementedException()
+            Try
+                Using fs As New IO.FileStream(pstrIniFile, IO.FileMode.Open, IO.FileAccess.Read)
+                    Xml初期設定 = CType(New System.Xml.Serialization.XmlSerializer(GetType(clsXml初期設定)).Deserialize(fs), clsXml初期設定)
+                End Using
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
         End Function
 
+        ''' <summary>Xmlオラクル の接続文字列で mcnnMate を開く</summary>
         Public Function pfcDBOpen() As Boolean
-            Throw New NotImplementedException()
+            Try
+                mcnnMate.ConnectionString = Xml初期設定.Xmlオラクル
+                mcnnMate.Open()
+                Return True
+            Catch ex As Exception
+                psbログ出力ERR(mstrPGMID, "(DB OPEN)", ex)
+                Return False
+            End Try
         End Function
 
+        ''' <summary>データベースの現在日時を mintSYSDATE (yyyyMMdd), mintSYSDATE_Time (HHmmss) へ</summary>
         Public Sub pfcGetSysdate()
-            Throw New NotImplementedException()
+            Const C_SQL As String = "SELECT CURRENT_TIMESTAMP FROM DUAL"
+            Dim cmd As New OracleCommand(C_SQL, mcnnMate)
+            Try
+                Dim dtm As Date = CDate(cmd.ExecuteScalar())
+                mintSYSDATE = dtm.Year * 10000 + dtm.Month * 100 + dtm.Day
+                mintSYSDATE_Time = dtm.Hour * 10000 + dtm.Minute * 100 + dtm.Second
+            Catch ex As Exception
+                psbログ出力ERR(mstrPGMID, C_SQL, ex)
+            Finally
+                cmd.Dispose()
+            End Try
         End Sub
 
+        ''' <summary>会社の仕入伝票番号を採番して mintSirtzSEQ_999 へ (1 ～ 999999、999999 の次は 1)</summary>
         Public Sub pfcGetSirtzSEQ_999()
-            Throw New NotImplementedException()
+            Dim strSQL As String = "UPDATE SIRTZSEQ SET SEQ = CASE WHEN SEQ >= 999999 THEN 1 ELSE SEQ + 1 END WHERE KAISYA = :KAISYA"
+            Dim trn As OracleTransaction = mcnnMate.BeginTransaction()
+            Try
+                If fncExec(strSQL, trn) = 0 Then
+                    strSQL = "INSERT INTO SIRTZSEQ (KAISYA, SEQ) VALUES (:KAISYA, 1)"
+                    fncExec(strSQL, trn)
+                End If
+                strSQL = "SELECT SEQ FROM SIRTZSEQ WHERE KAISYA = :KAISYA"
+                mintSirtzSEQ_999 = CInt(fncExec(strSQL, trn, True))
+                trn.Commit()
+            Catch ex As Exception
+                trn.Rollback()
+                psbログ出力ERR(mstrPGMID, strSQL, ex)
+            End Try
         End Sub
 
+        ''' <summary>会社 (:KAISYA) を引数に実行。blnScalar なら最初の値、でなければ件数</summary>
+        Private Function fncExec(ByVal strSQL As String, ByVal trn As OracleTransaction, Optional ByVal blnScalar As Boolean = False) As Object
+            Dim cmd As New OracleCommand(strSQL, mcnnMate)
+            Try
+                cmd.Transaction = trn
+                cmd.Parameters.Add("KAISYA", CInt(Xml初期設定.Xml会社))
+                Return If(blnScalar, cmd.ExecuteScalar(), cmd.ExecuteNonQuery())
+            Finally
+                cmd.Dispose()
+            End Try
+        End Function
+
+        ''' <summary>SQL エラーをログへ追記</summary>
         Public Sub psbログ出力ERR(ByVal strPGMID As String, ByVal strSQL As String, ByVal objEx As Exception)
-            Throw New NotImplementedException()
+            subLog("ERR", strPGMID, strSQL, objEx)
         End Sub
 
+        ''' <summary>SQL エラーをログへ追記 (書込み用)</summary>
         Public Sub psbログ出力ERR_LOG(ByVal strPGMID As String, ByVal strSQL As String, ByVal objEx As Exception)
-            Throw New NotImplementedException()
+            subLog("ERR_LOG", strPGMID, strSQL, objEx)
         End Sub
 
+        ''' <summary>XmlLOG_PATH (相対なら mstrPATH から) の PGMID_yyyyMMdd.log へ1行追記</summary>
+        Private Sub subLog(ByVal strKind As String, ByVal strPGMID As String, ByVal strSQL As String, ByVal objEx As Exception)
+            Try
+                Dim strDir As String = IO.Path.Combine(mstrPATH, Xml初期設定.XmlLOG_PATH)
+                IO.Directory.CreateDirectory(strDir)
+                IO.File.AppendAllText(IO.Path.Combine(strDir, strPGMID & "_" & Now.ToString("yyyyMMdd") & ".log"),
+                    Now.ToString("yyyy/MM/dd HH:mm:ss") & vbTab & strKind & vbTab & strPGMID & vbTab &
+                    If(objEx Is Nothing, "", objEx.Message.Replace(vbCr, " ").Replace(vbLf, " ")) & vbTab & strSQL & vbCrLf,
+                    New Text.UTF8Encoding(False))
+            Catch
+                ' ログが書けなくても処理は続ける
+            End Try
+        End Sub
+
+        ''' <summary>Xml初期設定 を共通設定ファイルへ書き戻す</summary>
         Public Sub psb共通終了()
-            Throw New NotImplementedException()
+            Using sw As New IO.StreamWriter(pstrIniFile, False, New Text.UTF8Encoding(False))
+                Call New System.Xml.Serialization.XmlSerializer(GetType(clsXml初期設定)).Serialize(sw, Xml初期設定)
+            End Using
         End Sub
 
     End Class

@@ -1,0 +1,104 @@
+-- Masters read by lib/Masters (system, other names, staff, supplier, department, product, set)
+-- and the purchase-slip number counter. Codes and amounts are NUMERIC, texts VARCHAR.
+
+CREATE TABLE IF NOT EXISTS SYSTM (         -- システムマスタ (one row per company)
+    KAISYA   NUMERIC NOT NULL PRIMARY KEY,
+    CD       NUMERIC DEFAULT 0,
+    NM       VARCHAR(60) DEFAULT ' ',      -- 会社名
+    SIRLOCK  NUMERIC DEFAULT 0,            -- 仕入ロック日付 yyyyMMdd
+    HASU     NUMERIC DEFAULT 0,            -- 端数処理
+    SIDENGYO NUMERIC DEFAULT 0             -- 仕入伝票の最大行数 (0 = program default)
+);
+
+CREATE TABLE IF NOT EXISTS SNAME (         -- その他名称 (MAIN 999 = switches)
+    KAISYA NUMERIC NOT NULL,
+    MAIN   NUMERIC NOT NULL,
+    SUB    NUMERIC NOT NULL,
+    NM     VARCHAR(60) DEFAULT ' ',
+    VALUE1 NUMERIC DEFAULT 0,
+    VALUE2 NUMERIC DEFAULT 0,
+    PRIMARY KEY (KAISYA, MAIN, SUB)
+);
+
+CREATE TABLE IF NOT EXISTS TANTO (         -- 担当者
+    KAISYA   NUMERIC NOT NULL,
+    CD       NUMERIC NOT NULL,
+    NM       VARCHAR(40) DEFAULT ' ',
+    LEVEL    NUMERIC DEFAULT 0,
+    PASSWORD NUMERIC DEFAULT 0,            -- 0 = no password
+    PRIMARY KEY (KAISYA, CD)
+);
+
+CREATE TABLE IF NOT EXISTS SIIRE (         -- 仕入先
+    KAISYA  NUMERIC NOT NULL,
+    CD      NUMERIC NOT NULL,
+    NM      VARCHAR(60) DEFAULT ' ',
+    SOUGAKU NUMERIC DEFAULT 0,             -- 1 = 内税 (総額)
+    TAXKUBN NUMERIC DEFAULT 0,             -- 消費税方式
+    TAXCOMP NUMERIC DEFAULT 0,             -- 消費税計算
+    HAKUBN  NUMERIC DEFAULT 0,             -- 発注区分
+    HAHOU   NUMERIC DEFAULT 0,             -- 発注方法
+    PRIMARY KEY (KAISYA, CD)
+);
+
+CREATE TABLE IF NOT EXISTS BUMON (         -- 部門
+    KAISYA NUMERIC NOT NULL,
+    CD     NUMERIC NOT NULL,
+    NM     VARCHAR(40) DEFAULT ' ',
+    SIRTAX NUMERIC DEFAULT 0,              -- 仕入税区分 0 外税 1 内税 2 非課税
+    PRIMARY KEY (KAISYA, CD)
+);
+
+CREATE TABLE IF NOT EXISTS SYOHN (         -- 商品 (CD = JAN)
+    KAISYA   NUMERIC NOT NULL,
+    TENPO    NUMERIC NOT NULL,
+    CD       NUMERIC NOT NULL,
+    NM       VARCHAR(60) DEFAULT ' ',
+    DELDATE  NUMERIC DEFAULT 0,            -- 0 = live
+    SIIRE    NUMERIC DEFAULT 0,
+    BUMON    NUMERIC DEFAULT 0,
+    MAKER    NUMERIC DEFAULT 0,
+    ITAK     NUMERIC DEFAULT 0,            -- 1 = 委託
+    SETKUB   NUMERIC DEFAULT 0,            -- 1 = セット商品
+    SIRTAX   NUMERIC DEFAULT 9,            -- 9 = 部門の税区分
+    DKIN     NUMERIC DEFAULT 0,            -- 原単価 税抜
+    DKINS    NUMERIC DEFAULT 0,            --        税込
+    UKIN     NUMERIC DEFAULT 0,            -- 売単価 税抜
+    UKINS    NUMERIC DEFAULT 0,            --        税込
+    TEIKA    NUMERIC DEFAULT 0,
+    HINBAN   VARCHAR(30) DEFAULT ' ',
+    COLONO   NUMERIC DEFAULT 0,
+    COLOR    VARCHAR(20) DEFAULT ' ',
+    SIZENO   NUMERIC DEFAULT 0,
+    SSIZE    VARCHAR(20) DEFAULT ' ',
+    KISETU   NUMERIC DEFAULT 0,
+    KIKAKCD1 NUMERIC DEFAULT 0,
+    KIKAKCD2 NUMERIC DEFAULT 0,
+    KIKAKCD3 NUMERIC DEFAULT 0,
+    KIKAKCD4 NUMERIC DEFAULT 0,
+    KIKAKCD5 NUMERIC DEFAULT 0,
+    KIKAKCD6 NUMERIC DEFAULT 0,
+    HINKUBN1 NUMERIC DEFAULT 0,
+    GENKA    NUMERIC DEFAULT 0,
+    PRES     NUMERIC DEFAULT 0,
+    PRIMARY KEY (KAISYA, TENPO, CD)
+);
+
+CREATE TABLE IF NOT EXISTS SETMF (         -- セット構成 (CD = set JAN, JAN = part)
+    KAISYA NUMERIC NOT NULL,
+    TENPO  NUMERIC NOT NULL,
+    CD     NUMERIC NOT NULL,
+    GYO    NUMERIC NOT NULL,
+    NM     VARCHAR(60) DEFAULT ' ',
+    JAN    NUMERIC DEFAULT 0,
+    PRIMARY KEY (KAISYA, TENPO, CD, GYO)
+);
+
+CREATE TABLE IF NOT EXISTS SIRTZSEQ (      -- 仕入伝票番号 (last number given, 1..999999)
+    KAISYA NUMERIC NOT NULL PRIMARY KEY,
+    SEQ    NUMERIC DEFAULT 0
+);
+
+INSERT INTO SYSTM (KAISYA, CD, NM, SIRLOCK, HASU, SIDENGYO)
+    VALUES (1, 0, 'テスト商事', 0, 0, 0) ON CONFLICT DO NOTHING;
+INSERT INTO SIRTZSEQ (KAISYA, SEQ) VALUES (1, 0) ON CONFLICT DO NOTHING;
