@@ -5,35 +5,6 @@ Imports GrapeCity.Win.MultiRow
 Partial Public Class frmH0322WS
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CntFP As cntFkeyPanel.cntFkeyPanel
-    Friend WithEvents CntHP As cntHaedPanel.cntHeadPanel
-    Friend WithEvents lbl処理区分 As System.Windows.Forms.Label
-    Friend WithEvents pnlKey As System.Windows.Forms.Panel
-    Friend WithEvents lblTenpoCD As System.Windows.Forms.Label
-    Friend WithEvents lblTenpoNM As System.Windows.Forms.Label
-    Friend WithEvents lblTantoNM As System.Windows.Forms.Label
-    Friend WithEvents lblSiireNM As System.Windows.Forms.Label
-    Friend WithEvents txtSDate As NnsTextBox.NnsTextBox
-    Friend WithEvents txtDenp As NnsTextBox.NnsTextBox
-    Friend WithEvents txtDDate As NnsTextBox.NnsTextBox
-    Friend WithEvents txtTenpo As NnsTextBox.NnsTextBox
-    Friend WithEvents chkItaku As System.Windows.Forms.CheckBox
-    Friend WithEvents txtTAX As NnsTextBox.NnsTextBox
-    Friend WithEvents cboKUBUN As System.Windows.Forms.ComboBox
-    Friend WithEvents pnlTAIL As System.Windows.Forms.Panel
-    Friend WithEvents lblTkosu As System.Windows.Forms.Label
-    Friend WithEvents lblTUkei As System.Windows.Forms.Label
-    Friend WithEvents lblTDkei As System.Windows.Forms.Label
-    Friend WithEvents cboTenpo As System.Windows.Forms.ComboBox
-    Friend WithEvents cboTanto As System.Windows.Forms.ComboBox
-    Friend WithEvents cboSiire As System.Windows.Forms.ComboBox
-    Friend WithEvents txtGoukei As NnsTextBox.NnsTextBox
-    Friend WithEvents lblPrinter As System.Windows.Forms.Label
-    Friend WithEvents txtH_Denp As NnsTextBox.NnsTextBox
-    Friend WithEvents txtSiire As NnsTextBox.NnsTextBox
-    Friend WithEvents txtUnsou As NnsTextBox.NnsTextBox
-    Friend WithEvents mrsMeisai As GrapeCity.Win.MultiRow.GcMultiRow
-    Friend WithEvents txtDENP_入荷 As NnsTextBox.NnsTextBox
     Friend WithEvents lblTzansuu As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
 
@@ -46,13 +17,13 @@ Partial Public Class frmH0322WS
     Private mblnERR_On As Boolean                   ' Leave時のERR制御用
     Private mblnFlgUpKey As Boolean
     Private mctrlKey(12) As Control
-    Private mXml画面定義 As XmlData
-    Private mint総合計額 As Integer = 0
-    Private mblnDoubleAction As Boolean = False
-    Private mIniCnnState As ConnectionState                         ''接続状態
+    Private mXml画面定義 As XmlData                  ' XMLの画面定義クラス
+    Private mint総合計額 As Integer = 0              ' 修正時、既に保存されている総合計額
+    Private mblnDoubleAction As Boolean = False     ' ダブルクリック、ダブルアクション防止用
+    Private mIniCnnState As ConnectionState         ' 初期表示時のコネクション接続状態
     Private mblnModeASP As Boolean = False
     Private mstrNextFocus As String = ""
-    Private mdecOldTax As Decimal = 0
+    Private mdecOldTax As Decimal = 0               '#3253 修正前の消費税を退避する。
 
     Public Sub New()
         InitializeComponent()

@@ -91,7 +91,7 @@ Public Class frmHTTZM_Meisai
 
         '入力値
 
-        intS_DATE = CInt(Me.lblS_DATE.Text)
+        intS_DATE = fncCheck_CInt(Me.lblS_DATE.Text)
         ' lblTenpo and lblSEQ are hidden, and each of these labels must hold a whole number, or
         ' CInt throws.
         intTenpo = CInt(Me.lblTenpo.Text)
