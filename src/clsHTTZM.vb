@@ -33,7 +33,7 @@ Public Class clsHTTZM
     ''' </summary>
     Public Function CheckSEQ(ByVal intDenp As Integer, ByVal intKubn As Integer) As Integer
         gudtKey = New Data_Key
-        Dim dtb As DataTable = fncSelect(mobjCommDB, "SELECT COUNT(*) AS CNT FROM (SELECT DISTINCT TENPO, S_DATE, SEQ FROM HTTZM" &
+        Dim dtb As DataTable = mobjCommDB.pfcSelect("SELECT COUNT(*) AS CNT FROM (SELECT DISTINCT TENPO, S_DATE, SEQ FROM HTTZM" &
             " WHERE KAISYA = :KAISYA AND DENP = :DENP AND KUBN = :KUBN AND KOSI = 0) X",
             "KAISYA", gintIni会社, "DENP", intDenp, "KUBN", intKubn)
         If dtb Is Nothing Then Return -1
@@ -43,7 +43,7 @@ Public Class clsHTTZM
     ''' <summary>伝票番号で未取込の入荷伝票 (複数なら最新) を読む。件数 (無ければ 0、エラー時 -1)</summary>
     Public Function GetJanKosu_ByDenp(ByVal intDenp As Integer, ByVal intKubn As Integer) As Integer
         Dim udtKey As New Data_Key
-        Dim dtb As DataTable = fncSelect(mobjCommDB, "SELECT TENPO, S_DATE, SEQ FROM HTTZM" &
+        Dim dtb As DataTable = mobjCommDB.pfcSelect("SELECT TENPO, S_DATE, SEQ FROM HTTZM" &
             " WHERE KAISYA = :KAISYA AND DENP = :DENP AND KUBN = :KUBN AND KOSI = 0 ORDER BY S_DATE DESC, SEQ DESC",
             "KAISYA", gintIni会社, "DENP", intDenp, "KUBN", intKubn)
         glstData.Clear()
@@ -61,7 +61,7 @@ Public Class clsHTTZM
         Dim udtM As Data_M
         gudtKey = udtKey
         glstData.Clear()
-        Dim dtb As DataTable = fncSelect(mobjCommDB, "SELECT JAN, SUM(KOSU) AS KOSU FROM HTTZM" &
+        Dim dtb As DataTable = mobjCommDB.pfcSelect("SELECT JAN, SUM(KOSU) AS KOSU FROM HTTZM" &
             " WHERE KAISYA = :KAISYA AND TENPO = :TENPO AND S_DATE = :S_DATE AND SEQ = :SEQ AND KUBN = :KUBN AND KOSI = 0" &
             " GROUP BY JAN ORDER BY MIN(GYO)",
             "KAISYA", udtKey.intKAISYA, "TENPO", udtKey.intTENPO, "S_DATE", udtKey.intS_DATE, "SEQ", udtKey.intSEQ, "KUBN", intKubn)

@@ -57,30 +57,11 @@ Module modH0322MF_Get
     Private Function fncGetMF(ByVal strSQL As String, Optional ByVal intMain As Integer = -1) As DataTable
         Dim dtb As DataTable
         If intMain >= 0 Then
-            dtb = fncSelect(gobjCommDB, strSQL, "KAISYA", gintIni会社, "MAIN", intMain)
+            dtb = gobjCommDB.pfcSelect(strSQL, "KAISYA", gintIni会社, "MAIN", intMain)
         Else
-            dtb = fncSelect(gobjCommDB, strSQL, "KAISYA", gintIni会社)
+            dtb = gobjCommDB.pfcSelect(strSQL, "KAISYA", gintIni会社)
         End If
         If dtb Is Nothing Then dtb = fncNewTable()
-        Return dtb
-    End Function
-
-    ''' <summary>SELECT を実行する (prm は 名前, 値, ...)。失敗時はログを出して Nothing</summary>
-    Public Function fncSelect(ByVal objCommDB As clsCommDB.mclsCommDB, ByVal strSQL As String, ByVal ParamArray prm() As Object) As DataTable
-        Dim dtb As New DataTable
-        Try
-            Using cmd As New OracleCommand(strSQL, objCommDB.mcnnMate)
-                For i As Integer = 0 To prm.Length - 2 Step 2
-                    cmd.Parameters.Add(CStr(prm(i)), prm(i + 1))
-                Next
-                Using adp As New OracleDataAdapter(cmd)
-                    adp.Fill(dtb)
-                End Using
-            End Using
-        Catch ex As Exception
-            objCommDB.psbログ出力ERR(gstrPGMID, strSQL, ex)
-            Return Nothing
-        End Try
         Return dtb
     End Function
 

@@ -94,11 +94,11 @@ Namespace frmDENP_GET
             End If
             If blnOrder Then
                 strSQL &= " GROUP BY A.KUBN, A.TENPO, A.SIIRE, B.NM, A.S_DATE, A.DENP ORDER BY A.S_DATE DESC, A.DENP DESC"
-                subFill(mcnnMate, gobjCommDB, strSQL, prm, "伝票番号", "発注日", "区分", "店舗", "仕入先", "仕入先名",
+                subFill(gobjCommDB, strSQL, prm, "伝票番号", "発注日", "区分", "店舗", "仕入先", "仕入先名",
                         "行数", "発注数", "仕入済数")
             Else
                 strSQL &= " ORDER BY A.S_DATE DESC, A.DENP DESC"
-                subFill(mcnnMate, gobjCommDB, strSQL, prm, "伝票番号", "処理日付", "伝票日付", "区分", "店舗", "仕入先",
+                subFill(gobjCommDB, strSQL, prm, "伝票番号", "処理日付", "伝票日付", "区分", "店舗", "仕入先",
                         "仕入先名", "連番", "行数", "数量", "原価計")
             End If
         End Sub

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports Oracle.DataAccess.Client
 
 Namespace frmMASTER_GET
 
@@ -94,23 +93,14 @@ Namespace frmMASTER_GET
             Return lng
         End Function
 
-        ''' <summary>SQL を :名前 のパラメータ (名前, 値 の組) で実行し一覧に出す。heads は列の見出し (列の順)。</summary>
-        Protected Sub subFill(ByVal cnn As OracleConnection, ByVal objDB As clsCommDB.mclsCommDB, ByVal strSQL As String,
+        ''' <summary>SQL を :名前 のパラメータ (名前, 値 の組) で実行し一覧に出す (失敗はログと通知)。heads は列の見出し (列の順)。</summary>
+        Protected Sub subFill(ByVal objDB As clsCommDB.mclsCommDB, ByVal strSQL As String,
                               ByVal prm As List(Of Object), ByVal ParamArray heads() As String)
-            Dim dt As New DataTable
-            Try
-                Using cmd As New OracleCommand(strSQL, cnn)
-                    For i As Integer = 0 To prm.Count - 1 Step 2
-                        cmd.Parameters.Add(CStr(prm(i)), prm(i + 1))
-                    Next
-                    Using da As New OracleDataAdapter(cmd)
-                        da.Fill(dt)
-                    End Using
-                End Using
-            Catch ex As Exception
-                objDB.psbログ出力ERR(objDB.mstrPGMID, strSQL, ex)
-                MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            End Try
+            Dim dt As DataTable = objDB.pfcSelect(strSQL, prm.ToArray())
+            If dt Is Nothing Then
+                MessageBox.Show("検索できませんでした。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                dt = New DataTable
+            End If
             grdList.DataSource = dt
             For i As Integer = 0 To Math.Min(heads.Length, grdList.Columns.Count) - 1
                 grdList.Columns(i).HeaderText = heads(i)

@@ -117,7 +117,7 @@ Namespace frmMASTER_GET
             strSQL &= fncRange(strCD, 2, txtFrom2, txtTo2, prm)
             strSQL &= If(intSort = 0, " ORDER BY CD", " ORDER BY NM, CD")
 
-            subFill(mcnnMate, mobjCmn, strSQL, prm, "コード", fncTitle() & "名")
+            subFill(mobjCmn, strSQL, prm, "コード", fncTitle() & "名")
         End Sub
 
         ''' <summary>コード範囲の条件 (欄に入力値が入る。隠れていても To が 0 以外なら絞る)。</summary>

@@ -55,7 +55,7 @@ Namespace frmSYOHN_SELECT
                 prm.AddRange({"JAN", fncNum(txtJAN)})
             End If
             strSQL &= " ORDER BY CD"
-            subFill(CommDB.mcnnMate, CommDB, strSQL, prm, "JAN", "商品名", "品番", "原単価", "売単価")
+            subFill(CommDB, strSQL, prm, "JAN", "商品名", "品番", "原単価", "売単価")
         End Sub
 
         Protected Overrides Sub subPick(rows As List(Of DataRow))

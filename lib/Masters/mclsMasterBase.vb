@@ -10,22 +10,9 @@ Namespace clsCommDB
         Public mcnnMate As OracleConnection
         Public mobjcommDB As mclsCommDB
 
-        ''' <summary>SELECT を実行する。prm は 名前, 値, 名前, 値 ...。失敗時はログを出して Nothing</summary>
+        ''' <summary>SELECT を実行する (mclsCommDB.pfcSelect)</summary>
         Protected Function fncSelect(ByVal strSQL As String, ByVal ParamArray prm() As Object) As DataTable
-            Dim dtb As New DataTable
-            Dim cmd As New OracleCommand(strSQL, mcnnMate)
-            Try
-                For i As Integer = 0 To prm.Length - 2 Step 2
-                    cmd.Parameters.Add(CStr(prm(i)), prm(i + 1))
-                Next
-                Call New OracleDataAdapter(cmd).Fill(dtb)
-            Catch ex As Exception
-                mobjcommDB.psbログ出力ERR(mobjcommDB.mstrPGMID, strSQL, ex)
-                dtb = Nothing
-            Finally
-                cmd.Dispose()
-            End Try
-            Return dtb
+            Return mobjcommDB.pfcSelect(strSQL, prm)
         End Function
 
         ''' <summary>数値列 (NULL は 0)</summary>

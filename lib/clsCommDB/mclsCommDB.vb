@@ -93,6 +93,25 @@ Namespace clsCommDB
             End Try
         End Function
 
+        ''' <summary>SELECT を :名前 のパラメータ (名前, 値, ...) で実行する。失敗時はログを出して Nothing</summary>
+        Public Function pfcSelect(ByVal strSQL As String, ByVal ParamArray prm() As Object) As DataTable
+            Dim dtb As New DataTable
+            Try
+                Using cmd As New OracleCommand(strSQL, mcnnMate)
+                    For i As Integer = 0 To prm.Length - 2 Step 2
+                        cmd.Parameters.Add(CStr(prm(i)), prm(i + 1))
+                    Next
+                    Using adp As New OracleDataAdapter(cmd)
+                        adp.Fill(dtb)
+                    End Using
+                End Using
+            Catch ex As Exception
+                psbログ出力ERR(mstrPGMID, strSQL, ex)
+                Return Nothing
+            End Try
+            Return dtb
+        End Function
+
         ''' <summary>データベースの現在日時を mintSYSDATE (yyyyMMdd), mintSYSDATE_Time (HHmmss) へ</summary>
         Public Sub pfcGetSysdate()
             Const C_SQL As String = "SELECT CURRENT_TIMESTAMP FROM DUAL"
