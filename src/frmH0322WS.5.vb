@@ -376,8 +376,8 @@ Partial Public Class frmH0322WS
             mrsMeisai(intMRow, "KOSU").Value = .decKOSU
             mrsMeisai(intMRow, "DKINN").Value = .decDKINN
             mrsMeisai(intMRow, "DKEIN").Value = .decDKEIN
-            mrsMeisai(intMRow, "UKINN").Value = .decUKIN
-            mrsMeisai(intMRow, "UKEIN").Value = .decUKEI
+            mrsMeisai(intMRow, "UKINN").Value = .decUKINN
+            mrsMeisai(intMRow, "UKEIN").Value = .decUKEIN
 
             Call SetForeColor(intMRow)
         End With
@@ -433,8 +433,8 @@ Partial Public Class frmH0322WS
 
                 mrsMeisai(intMRow, "DKINN").Value = .decDKINN
                 mrsMeisai(intMRow, "DKEIN").Value = .decDKEIN
-                mrsMeisai(intMRow, "UKINN").Value = .decUKIN
-                mrsMeisai(intMRow, "UKEIN").Value = .decUKEI
+                mrsMeisai(intMRow, "UKINN").Value = .decUKINN
+                mrsMeisai(intMRow, "UKEIN").Value = .decUKEIN
                 If .intERR = 99999999 Then
                     Call ChageRowColor(intMRow, Color.Orange)
                 End If
