@@ -13,14 +13,9 @@ Namespace Oracle.DataAccess.Client
         Public Property CommandType As CommandType = CommandType.Text
         Public Property Connection As OracleConnection
         Public Property Transaction As OracleTransaction
-        Public Property BindByName As Boolean
         Public ReadOnly Property Parameters As New OracleParameterCollection()
 
         Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal sql As String)
-            CommandText = sql
         End Sub
 
         Public Sub New(ByVal sql As String, ByVal conn As OracleConnection)

@@ -15,10 +15,6 @@ Namespace Oracle.DataAccess.Client
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal connStr As String)
-            ConnectionString = connStr
-        End Sub
-
         ''' <summary>"Data Source=host[:port][/dbname];User Id=u;Password=p" (other keys ignored).</summary>
         Public Property ConnectionString As String
             Get

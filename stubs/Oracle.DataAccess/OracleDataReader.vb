@@ -43,12 +43,6 @@ Namespace Oracle.DataAccess.Client
             Return mPos < mRows.Count
         End Function
 
-        Public ReadOnly Property HasRows As Boolean
-            Get
-                Return mRows.Count > 0
-            End Get
-        End Property
-
         Public ReadOnly Property FieldCount As Integer
             Get
                 Return mNames.Count
@@ -80,10 +74,6 @@ Namespace Oracle.DataAccess.Client
                 Return mRows(mPos)(GetOrdinal(name))
             End Get
         End Property
-
-        Public Function IsDBNull(ByVal i As Integer) As Boolean
-            Return Item(i) Is DBNull.Value
-        End Function
 
         Public Sub Close()
         End Sub
