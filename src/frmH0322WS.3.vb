@@ -156,7 +156,7 @@ Partial Public Class frmH0322WS
         Dim intMRow As Integer = 0
         '
         For intRow As Integer = intMRow To mrsMeisai.RowCount - 2
-            intGyo += 1
+            intGyo = gudtMeisai(intRow + 1).intHGyo
             ' gudtMeisai is indexed one above the grid row. A row is marked as received only when
             ' it is not flagged for deletion and its ZANSUU is 0. A cell holding Nothing converts
             ' to 0 under CInt.

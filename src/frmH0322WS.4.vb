@@ -233,9 +233,8 @@ Partial Public Class frmH0322WS
                     Case 5 : If gintIni処理店舗 <> 99999 Then
                             mctrlKey(i).Text = gintIni処理店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni処理店舗)
                         Else
-                            mctrlKey(i).Text = "" : lblTenpoNM.Text = ""
+                            mctrlKey(i).Text = gintIni店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni店舗)
                         End If
-                        mctrlKey(i).Text = gintIni店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni店舗)
                     Case 6 : mctrlKey(i).Text = gudt項目(i).strNewSet : lblSiireNM.Text = "" : lblSOUGAKU.Text = ""
                     Case 8 : mctrlKey(i).Text = glngIni担当者.ToString : lblTantoNM.Text = fncGetNM_MyTable(gdtbTANTO, glngIni担当者)
                     ' A zero setting leaves the date blank. Any other value puts today's date in.

@@ -53,9 +53,9 @@ Public Class JobTests
                    Assert.Equal({"10001,10,6,4", "10003,5,5,0"}, GridRows("JAN", "HACYU_KOSU", "KOSU", "ZANSUU"))
                    Await Enter("txtDenp", "")
                    Await Keys("{F12}", Yes)
-                   Assert.Equal({"1,10001,6,5001,1", "2,10003,5,5001,2"}, Rows("SELECT GYO, JAN, KOSU, HDENP, HGYO FROM SITZM WHERE DENP = 8001 ORDER BY GYO"))
-                   Assert.Equal({$"1,6,8001,{Today},0", $"2,5,8001,{Today},{Today}"}, Rows("SELECT GYO, SIKOSU, SIDENP, SIDATE, SIENDDATE FROM HACYU WHERE DENP = 5001 ORDER BY GYO"))
-                   Assert.Equal({"1,0", $"2,{Today}"}, Rows("SELECT GYO, EDATE FROM JYTZM WHERE DENP = 601 ORDER BY GYO"))
+                   Assert.Equal({"1,10001,6,5001,1", "2,10003,5,5001,3"}, Rows("SELECT GYO, JAN, KOSU, HDENP, HGYO FROM SITZM WHERE DENP = 8001 ORDER BY GYO"))
+                   Assert.Equal({$"1,6,8001,{Today},0", "2,0,0,0,0", $"3,5,8001,{Today},{Today}"}, Rows("SELECT GYO, SIKOSU, SIDENP, SIDATE, SIENDDATE FROM HACYU WHERE DENP = 5001 ORDER BY GYO"))
+                   Assert.Equal({"1,0", $"2,{Today}", "3,0"}, Rows("SELECT GYO, EDATE FROM JYTZM WHERE DENP = 601 ORDER BY GYO"))
                    Assert.Equal({"1", "1"}, Rows("SELECT KOSI FROM HTTZM"))
                End Function)
     End Sub
@@ -193,10 +193,10 @@ Public Class JobTests
                    Await Enter("txtDenp", "")
                    Await Keys("10001{Return}4{Return}")
                    Await Keys("{F3}")
-                   Assert.Equal({"", "", "", "0", "0"}, {T("txtSiire"), T("lblSiireNM"), T("txtDenp"), Grid.RowCount.ToString, T("lblTkosu")})
+                   Assert.Equal({"", "", "", "0", "0", "2", "駅前店"}, {T("txtSiire"), T("lblSiireNM"), T("txtDenp"), Grid.RowCount.ToString, T("lblTkosu"), T("txtTenpo"), T("lblTenpoNM")})
                    Assert.Same(C("cboKUBUN"), F.ActiveControl)
                    Assert.Empty(Rows("SELECT * FROM SITZT WHERE DENP = 8001"))
-               End Function)
+               End Function, "Xml処理店舗", "2")
     End Sub
 
     <Fact>

@@ -136,6 +136,13 @@ Public Class RuleTests
                    Assert.Equal({"該当の入荷伝票番号はありませんでした", "発注数量を超える個数は不正です", "　新規登録処理　を実行してもいよろしいですか？　"}, Shown.Skip(1))
                    Assert.Equal({$"10,8001,{Today}"}, Rows("SELECT SIKOSU, SIDENP, SIENDDATE FROM HACYU WHERE DENP = 5002"))
                    Assert.Equal({$"{Today}", $"{Today}"}, Rows("SELECT EDATE FROM JYTZM WHERE HADENP = 5002"))
+                   ' a return slip lists no order (5001 is still open)
+                   Await Keys("{Down}{F11}", Function(frm)
+                                                 Assert.Equal(0, All(frm).OfType(Of DataGridView)().First().RowCount)
+                                                 Button(frm, "キャンセル").PerformClick()
+                                                 Return Task.CompletedTask
+                                             End Function)
+                   Assert.Equal({"02 返品", "", "0"}, {T("cboKUBUN"), T("txtH_Denp"), Grid.RowCount.ToString})
                End Function)
     End Sub
 
@@ -165,7 +172,7 @@ Public Class RuleTests
                    Await Keys("{F12}", Yes, Ok)
                    Assert.Equal("伝票番号 :   8001 の登録(削除)に失敗しました。", Shown(1))
                    Assert.Empty(Rows("SELECT DENP FROM SITZT WHERE DENP = 8001 UNION ALL SELECT DENP FROM SITZM WHERE DENP = 8001"))
-                   Assert.Equal({"0,0", "0,0"}, Rows("SELECT SIKOSU, SIENDDATE FROM HACYU WHERE DENP = 5001"))
+                   Assert.Equal({"0,0", "0,0", "0,0"}, Rows("SELECT SIKOSU, SIENDDATE FROM HACYU WHERE DENP = 5001"))
                    Assert.Equal({"0", "0"}, Rows("SELECT KOSI FROM HTTZM"))
                    Assert.Equal(3, Grid.RowCount)
                End Function)

@@ -27,14 +27,16 @@ INSERT INTO SETMF (KAISYA, TENPO, CD, GYO, JAN) VALUES (1, 1, 40001, 1, 10001), 
  (1, 1, 40002, 1, 10001), (1, 1, 40002, 2, 99999);
 INSERT INTO SIRTZSEQ (KAISYA, SEQ) VALUES (1, 8000);
 
--- order 5001 (nothing received), arrival slip for it; order 5002 line 1 partly received by slip 7001
-INSERT INTO HACYU (KAISYA, S_DATE, TENPO, KUBN, SIIRE, DENP, GYO, TANTO, BUMON, JAN, KOSU, DKIN, DKINS, MEMO1, SIKOSU, SIDATE, SIDENP) VALUES
- (1, {P}, 1, 1, 100, 5001, 1, 1, 10, 10001, 10, 105, 115, '至急', 0, 0, 0),
- (1, {P}, 1, 1, 100, 5001, 2, 1, 10, 10003, 5, 100, 110, '至急', 0, 0, 0),
- (1, {P}, 1, 1, 100, 5002, 1, 1, 10, 10001, 10, 105, 115, ' ', 3, {T}, 7001);
+-- order 5001 (nothing received, line 2 deleted), arrival slip for it; order 5002 line 1 partly received by slip 7001
+INSERT INTO HACYU (KAISYA, S_DATE, TENPO, KUBN, SIIRE, DENP, GYO, TANTO, BUMON, JAN, KOSU, DKIN, DKINS, MEMO1, SIKOSU, SIDATE, SIDENP, DELDATE) VALUES
+ (1, {P}, 1, 1, 100, 5001, 1, 1, 10, 10001, 10, 105, 115, '至急', 0, 0, 0, 0),
+ (1, {P}, 1, 1, 100, 5001, 2, 1, 20, 10002, 1, 300, 300, '至急', 0, 0, 0, {P}),
+ (1, {P}, 1, 1, 100, 5001, 3, 1, 10, 10003, 5, 100, 110, '至急', 0, 0, 0, 0),
+ (1, {P}, 1, 1, 100, 5002, 1, 1, 10, 10001, 10, 105, 115, ' ', 3, {T}, 7001, 0);
 INSERT INTO KMF (KAISYA, CD, NM) VALUES (1, 900, '田中様');
 INSERT INTO JYTZM (KAISYA, TENPO, S_DATE, DENP, GYO, KYAKU, JAN, KOSU, HADENP, HAGYO, HDATE) VALUES
- (1, 1, {P}, 601, 1, 900, 10001, 4, 5001, 1, {P}), (1, 1, {P}, 601, 2, 900, 10003, 5, 5001, 2, {P}),
+ (1, 1, {P}, 601, 1, 900, 10001, 4, 5001, 1, {P}), (1, 1, {P}, 601, 2, 900, 10003, 5, 5001, 3, {P}),
+ (1, 1, {P}, 601, 3, 900, 10002, 1, 5001, 2, {P}),
  (1, 1, {P}, 602, 1, 900, 10001, 2, 5002, 1, {P}), (1, 1, {P}, 602, 2, 901, 10001, 1, 5002, 1, {P});
 INSERT INTO HTTZM (KAISYA, TENPO, S_DATE, SEQ, KUBN, GYO, DENP, HTNO, SIIRE, JAN, KOSU, KOSI) VALUES
  (1, 1, {T}, 1, 1, 1, 5001, 77, 100, 10001, 6, 0), (1, 1, {T}, 1, 1, 2, 5001, 77, 100, 10003, 5, 0);

@@ -6,7 +6,7 @@ Namespace frmDENP_GET
 
     ''' <summary>
     ''' 伝票検索 (F11): gintInDenpNo 33 発注伝票 (HACYU、gintIn仕入完了除外 = 1 で仕入完了の行を除く)、
-    ''' 37 仕入伝票 (SITZT、区分で絞る)。条件の 0 は絞らない。日付範囲は 発注日 / 伝票日付。
+    ''' 37 仕入伝票 (SITZT)。どちらも区分で絞り、条件の 0 は絞らない。日付範囲は 発注日 / 伝票日付。
     ''' 選択で gblnOutFlag と gintOut～ (発注伝票の 伝票日付 は発注日、連番 は 0)。
     ''' </summary>
     Public Class mFrmDENP_GET
@@ -79,8 +79,8 @@ Namespace frmDENP_GET
                 strSQL = "SELECT A.DENP, A.S_DATE, A.DDATE, A.KUBN, A.TENPO, A.SIIRE, B.NM, A.SEQ, A.GYO, A.TKOSU, A.TDKEIN" &
                          " FROM SITZT A LEFT JOIN SIIRE B ON B.KAISYA = A.KAISYA AND B.CD = A.SIIRE" &
                          " WHERE A.KAISYA = :KAISYA AND A.DELDATE = 0"
-                strSQL &= fncCond("A.KUBN", "KUBN", gintIn区分, prm)
             End If
+            strSQL &= fncCond("A.KUBN", "KUBN", gintIn区分, prm)
             strSQL &= fncCond("A.TENPO", "TENPO", fncNum(txtTenpo), prm)
             strSQL &= fncCond("A.SIIRE", "SIIRE", fncNum(txtSiire), prm)
             strSQL &= fncCond("A.DENP", "DENP", fncNum(txtDenp), prm)
