@@ -83,6 +83,9 @@ CREATE TABLE IF NOT EXISTS SYOHN (         -- 商品 (CD = JAN)
     PRES     NUMERIC DEFAULT 0,
     PRIMARY KEY (KAISYA, TENPO, CD)
 );
+-- columns added later: loading onto an older database adds them there too
+ALTER TABLE SYOHN ADD COLUMN IF NOT EXISTS KISETUNM VARCHAR(20) DEFAULT ' ';   -- 季節名
+ALTER TABLE SYOHN ADD COLUMN IF NOT EXISTS HINKUBN2 NUMERIC DEFAULT 0;         -- 品区分2
 
 CREATE TABLE IF NOT EXISTS SETMF (         -- セット構成 (CD = set JAN, JAN = part)
     KAISYA NUMERIC NOT NULL,

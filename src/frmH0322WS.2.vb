@@ -389,6 +389,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     Call DispMrsKOSU()
 
                 End If
+                frmSrch.Dispose()
                 frmSrch = Nothing
 
             Case 6
@@ -421,6 +422,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     Call subFkey_Function()
                     Call subSetFocus_KeyControl()
                 End If
+                If frmPSW IsNot Nothing Then frmPSW.Dispose()
             Case 8          '伝票削除ボタン
                 frmPSW = Nothing
                 If gintIni伝票削除Pass > 0 Then
@@ -550,6 +552,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     CntFP.cntsubFP_Disp(5)
                     CntFP.Refresh()
                 End If
+                If frmPSW IsNot Nothing Then frmPSW.Dispose()
                 CntFP.cntsubFP_Disp(1)
             Case 17          '設定
                 Dim frmSetting As frmH0322WS_設定
@@ -565,6 +568,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     Call sub画面項目セット処理()
                     Call sub画面初期化(True)
                 End If
+                frmSetting.Dispose()
                 frmSetting = Nothing
                 Call CntFP.cntsubFP_Disp(1)
                 Call subSetFocus_KeyControl()

@@ -112,9 +112,9 @@ Partial Public Class frmH0322WS
         gudtGoukei.decTUKEIS = decTUKEIS
         gudtGoukei.decTUKEIN = decTUKEIN
         gudtGoukei.decNEBIKI = 0
-        ' txtUnsou must already hold numeric text here, because CDec raises on blank text. The
-        ' blank-to-"0" defaulting happens only later, in subTotal_ALL.
-        gudtGoukei.decSORYO = CDec(txtUnsou.Text)
+        ' A blank txtUnsou counts as 0 here. The box itself is set to "0" only later, in
+        ' subTotal_ALL.
+        gudtGoukei.decSORYO = fncCheck_CLng(txtUnsou.Text)
         ' The stored tax is read back from txtTAX, not taken from decTAX, so a hand-entered tax is
         ' what gets saved.
         gudtGoukei.decTAXKIN = fncCheck_CLng(txtTAX.Text)
@@ -648,7 +648,7 @@ Partial Public Class frmH0322WS
             .intKIKAKCD6 = udtSYOHN.mintKIKAKCD6
 
             .intHINKUBN1 = udtSYOHN.mintHINKUBN1
-            .intHINKUBN2 = udtSYOHN.mintKIKAKCD2
+            .intHINKUBN2 = udtSYOHN.mintHINKUBN2
 
             .intGENKA = udtSYOHN.mintGENKA ''No.002追加
 
@@ -664,7 +664,7 @@ Partial Public Class frmH0322WS
 
             .strCOLONAME = udtSYOHN.mstrCOLOR
             .strSIZENAME = udtSYOHN.mstrSSIZE
-            .strKISETUNM = udtSYOHN.mstrCOLOR
+            .strKISETUNM = udtSYOHN.mstrKISETUNM
 
             .intSIRTAX = udtSYOHN.mintSIRTAX       'No.003追加
 

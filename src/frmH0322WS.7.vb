@@ -443,6 +443,7 @@ Partial Public Class frmH0322WS
         ' 仕入先マスター検索
         If fncGetSiireInfo(gobjHACY.mudtKey.intSIIRE) = False Then
             strMsg = "仕入先情報 なし"
+            MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         With Me
@@ -713,8 +714,9 @@ Partial Public Class frmH0322WS
                 If (Not currentCtrl.Text Is Nothing) Then
                     ' The limit is the character count of Maximum, not its value. With Maximum
                     ' 9999, a fifth character is blocked whatever the digits, and "-" and "."
-                    ' count toward the length.
-                    If Len(currentCtrl.Text) >= currentCell.Maximum.ToString.Length Then
+                    ' count toward the length. Selected characters, which the key replaces, do not.
+                    Dim txtEdit As TextBoxBase = currentCtrl.Controls.OfType(Of TextBoxBase)().FirstOrDefault()
+                    If Len(currentCtrl.Text) - If(txtEdit Is Nothing, 0, txtEdit.SelectionLength) >= currentCell.Maximum.ToString.Length Then
                         e.Handled = True
                     End If
                 End If

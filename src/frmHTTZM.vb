@@ -131,7 +131,7 @@ Public Class frmHTTZM
     Private Sub dgvHTTZM_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvHTTZM.KeyDown
 
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter And dgvHTTZM.CurrentRow IsNot Nothing Then
             gintOutTenpo = dgvHTTZM.CurrentRow.Cells("TENPO").Value
             gintOutS_Date = dgvHTTZM.CurrentRow.Cells("S_DATE").Value
             gintOutSeq = dgvHTTZM.CurrentRow.Cells("SEQ").Value
@@ -148,6 +148,7 @@ Public Class frmHTTZM
 
     Private Sub dgvHTTZM_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvHTTZM.CellDoubleClick
 
+        If e.RowIndex < 0 Then Exit Sub
         gintOutTenpo = dgvHTTZM.CurrentRow.Cells("TENPO").Value
         gintOutS_Date = dgvHTTZM.CurrentRow.Cells("S_DATE").Value
         gintOutSeq = dgvHTTZM.CurrentRow.Cells("SEQ").Value

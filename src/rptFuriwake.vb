@@ -1476,6 +1476,7 @@ Public Class rptFuriwake
         ' instance yields no rows. An empty list ends the report on the first fetch.
         If mintI >= glstFuri.Count Then
             eArgs.EOF = True
+            mblnNewPage = False
         Else
             Dim udtFuri As Furiwake
             udtFuri = glstFuri.Item(mintI)

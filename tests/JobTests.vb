@@ -39,7 +39,7 @@ Public Class JobTests
                    Await Keys("{F12}", Yes)
                    Assert.Equal({"　新規登録処理　を実行してもいよろしいですか？　"}, Shown)
                    Assert.Equal({"8001,1,2,7,1320,42,100"}, Rows("SELECT DENP, TANTO, GYO, TKOSU, TDKEIN, TAXKIN, SIIRE FROM SITZT WHERE DENP = 8001"))
-                   Assert.Equal({"1,10001,4,420", "2,10002,3,900"}, Rows("SELECT GYO, JAN, KOSU, DKEIN FROM SITZM WHERE DENP = 8001 ORDER BY GYO"))
+                   Assert.Equal({"1,10001,4,420,3", "2,10002,3,900,0"}, Rows("SELECT GYO, JAN, KOSU, DKEIN, HINKUBN2 FROM SITZM WHERE DENP = 8001 ORDER BY GYO"))
                    Assert.Equal({"伝票番号 :   8001 を新規登録しました。", "", "0"}, {Message(), T("txtSiire"), Grid.RowCount.ToString})
                End Function)
     End Sub
@@ -67,6 +67,9 @@ Public Class JobTests
                    Await Open()
                    Await Enter("txtH_Denp", "5002", Ok)
                    Assert.Equal({"該当の入荷伝票番号はありませんでした"}, Shown)
+                   C("txtUnsou").Focus()       ' freight cleared, the box left for F5
+                   Await Keys("{End}{BackSpace}")
+                   Assert.Equal("", T("txtUnsou"))
                    Await Keys("{F5}", Async Function(frm)
                                           Dim grd = All(frm).OfType(Of DataGridView)().First()
                                           Await Until(Function() grd.RowCount > 0, "arrival slips")
@@ -82,8 +85,15 @@ Public Class JobTests
                    Assert.Equal({"10001,りんご,6", "10003,みかん,5"}, lines)
                    Assert.Equal("5001", T("txtDENP_入荷"))
                    Assert.Equal({"10001,7,6,1", "10003,,5,0"}, GridRows("JAN", "HACYU_KOSU", "KOSU", "ZANSUU"))
+                   Assert.Equal("0", T("txtUnsou"))
                    Await Enter("txtDENP_入荷", "5009", Ok)
                    Assert.Equal("この入荷伝票番号はありません。", Shown.Last())
+                   Exec("DELETE FROM HTTZM")   ' Enter in an empty list takes nothing
+                   Await Keys("{F5}", Async Function(frm)
+                                          Await Keys("{Return}")
+                                          Assert.False(frm.IsDisposed)
+                                          Button(frm, "戻る").PerformClick()
+                                      End Function)
                End Function)
     End Sub
 

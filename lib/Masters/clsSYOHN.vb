@@ -30,6 +30,7 @@ Namespace clsSYOHN
             Public mintSIZENO As Integer
             Public mstrSSIZE As String
             Public mintKISETU As Integer
+            Public mstrKISETUNM As String
             Public mintKIKAKCD1 As Integer
             Public mintKIKAKCD2 As Integer
             Public mintKIKAKCD3 As Integer
@@ -37,6 +38,7 @@ Namespace clsSYOHN
             Public mintKIKAKCD5 As Integer
             Public mintKIKAKCD6 As Integer
             Public mintHINKUBN1 As Integer
+            Public mintHINKUBN2 As Integer
             Public mintGENKA As Integer
             Public mintPRES As Integer
         End Structure
@@ -83,6 +85,7 @@ Namespace clsSYOHN
                 .mintSIZENO = N(row, "SIZENO")
                 .mstrSSIZE = S(row, "SSIZE")
                 .mintKISETU = N(row, "KISETU")
+                .mstrKISETUNM = S(row, "KISETUNM")
                 .mintKIKAKCD1 = N(row, "KIKAKCD1")
                 .mintKIKAKCD2 = N(row, "KIKAKCD2")
                 .mintKIKAKCD3 = N(row, "KIKAKCD3")
@@ -90,6 +93,7 @@ Namespace clsSYOHN
                 .mintKIKAKCD5 = N(row, "KIKAKCD5")
                 .mintKIKAKCD6 = N(row, "KIKAKCD6")
                 .mintHINKUBN1 = N(row, "HINKUBN1")
+                .mintHINKUBN2 = N(row, "HINKUBN2")
                 .mintGENKA = N(row, "GENKA")
                 .mintPRES = N(row, "PRES")
             End With
