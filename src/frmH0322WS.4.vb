@@ -233,7 +233,7 @@ Partial Public Class frmH0322WS
                     Case 5 : If gintIni処理店舗 <> 99999 Then
                             mctrlKey(i).Text = gintIni処理店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni処理店舗)
                         Else
-                            mctrlKey(i).Text = gintIni店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni店舗)
+                            mctrlKey(i).Text = "" : lblTenpoNM.Text = ""
                         End If
                     Case 6 : mctrlKey(i).Text = gudt項目(i).strNewSet : lblSiireNM.Text = "" : lblSOUGAKU.Text = ""
                     Case 8 : mctrlKey(i).Text = glngIni担当者.ToString : lblTantoNM.Text = fncGetNM_MyTable(gdtbTANTO, glngIni担当者)

@@ -40,7 +40,7 @@ Public Class JobTests
                    Assert.Equal({"　新規登録処理　を実行してもいよろしいですか？　"}, Shown)
                    Assert.Equal({"8001,1,2,7,1320,42,100"}, Rows("SELECT DENP, TANTO, GYO, TKOSU, TDKEIN, TAXKIN, SIIRE FROM SITZT WHERE DENP = 8001"))
                    Assert.Equal({"1,10001,4,420,3", "2,10002,3,900,0"}, Rows("SELECT GYO, JAN, KOSU, DKEIN, HINKUBN2 FROM SITZM WHERE DENP = 8001 ORDER BY GYO"))
-                   Assert.Equal({"伝票番号 :   8001 を新規登録しました。", "", "0"}, {Message(), T("txtSiire"), Grid.RowCount.ToString})
+                   Assert.Equal({"伝票番号 :   8001 を新規登録しました。", "", "0", ""}, {Message(), T("txtSiire"), Grid.RowCount.ToString, T("txtTenpo")})
                End Function)
     End Sub
 
