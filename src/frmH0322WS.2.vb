@@ -441,6 +441,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     Call subFkey_Function()
                     Call subSetFocus_KeyControl()
                 End If
+                If frmPSW IsNot Nothing Then frmPSW.Dispose()
             Case 9
                 Dim intType As Integer = cboKUBUN.SelectedIndex + 1
 
@@ -552,7 +553,6 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     CntFP.cntsubFP_Disp(5)
                     CntFP.Refresh()
                 End If
-                If frmPSW IsNot Nothing Then frmPSW.Dispose()
                 CntFP.cntsubFP_Disp(1)
             Case 17          '設定
                 Dim frmSetting As frmH0322WS_設定
