@@ -479,21 +479,21 @@ Partial Public Class frmH0322WS
 
     Private Sub Add_HttzmJan()
 
-        Dim str As Boolean = False
+        Dim blnFound As Boolean = False
         Dim udtWk As clsHTTZM.Data_M
         Dim i As Integer
-        Dim inty As Integer
+        Dim intMRow As Integer
         For Each udtWk In gobjHttzm.glstData
-            str = False
+            blnFound = False
             ' Only the first gintReadMax loaded entries are searched, so a JAN that is already on
             ' the slip is not added again.
             For i = 1 To gintReadMax
                 If udtWk.lngJAN = gudtMeisai(i).lngJAN Then
-                    str = True
+                    blnFound = True
                     Exit For
                 End If
             Next i
-            If str = False Then
+            If blnFound = False Then
                 mrsMeisai.RowCount += 1
                 If (gudtMeisai.Length <= mrsMeisai.RowCount) Then
                     ReDim Preserve gudtMeisai(mrsMeisai.RowCount + 5)
@@ -502,13 +502,13 @@ Partial Public Class frmH0322WS
 
                 ' Adding a row and then filling RowCount - 2 puts the product into the blank row
                 ' that was last, so a new blank row stays at the end.
-                inty = mrsMeisai.RowCount - 2
-                Call fncCell_JAN(inty, udtWk.lngJAN, True)
-                gudtMeisai(inty + 1).decKOSU = udtWk.decKOSU
-                Call subDisp_MeisaiArray(inty)
+                intMRow = mrsMeisai.RowCount - 2
+                Call fncCell_JAN(intMRow, udtWk.lngJAN, True)
+                gudtMeisai(intMRow + 1).decKOSU = udtWk.decKOSU
+                Call subDisp_MeisaiArray(intMRow)
                 '単品止め　※Row追加で変更しないときは入力不可
-                mrsMeisai(inty, "JAN").Selectable = False
-                mrsMeisai(inty, "JAN").Style.BackColor = Color.Yellow
+                mrsMeisai(intMRow, "JAN").Selectable = False
+                mrsMeisai(intMRow, "JAN").Style.BackColor = Color.Yellow
             End If
         Next udtWk
 

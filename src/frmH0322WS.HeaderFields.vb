@@ -334,9 +334,9 @@ Partial Public Class frmH0322WS
 
     Private Sub txtTenpo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTenpo.KeyDown
         Dim lngCD As Long
-        Dim intI As Integer = 3
+        Dim intMaster As Integer = 3
         If e.KeyCode = Keys.Home Then    ' Then サーチ
-            lngCD = fnc検索ByMasterGet(intI, lblTenpoNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblTenpoNM)
             ' A value of -1 means nothing was chosen, and the name label is rebuilt from the
             ' current text.
             If lngCD > -1 Then
@@ -350,9 +350,9 @@ Partial Public Class frmH0322WS
 
     Private Sub txtTenpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTenpoCD.Click, txtTenpo.DoubleClick
         Dim lngCD As Long
-        Dim intI As Integer = 3
+        Dim intMaster As Integer = 3
         If txtTenpo.Enabled = True Then
-            lngCD = fnc検索ByMasterGet(intI, lblTenpoNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblTenpoNM)
             If lngCD > -1 Then
                 txtTenpo.Text = lngCD.ToString
                 txtSiire.Focus()
@@ -366,10 +366,10 @@ Partial Public Class frmH0322WS
 
     Private Sub txtSiire_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSiire.KeyDown
         Dim lngCD As Long
-        Dim intI As Integer = 8
+        Dim intMaster As Integer = 8
 
         If e.KeyCode = Keys.Home Then    ' Then サーチ
-            lngCD = fnc検索ByMasterGet(intI, lblSiireNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblSiireNM)
             If lngCD > -1 Then
                 txtSiire.Text = lngCD.ToString
             End If
@@ -379,9 +379,9 @@ Partial Public Class frmH0322WS
 
     Private Sub txtSiire_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblSiireCD.Click, txtSiire.DoubleClick
         Dim lngCD As Long
-        Dim intI As Integer = 8
+        Dim intMaster As Integer = 8
         If txtSiire.Enabled = True Then
-            lngCD = fnc検索ByMasterGet(intI, lblSiireNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblSiireNM)
             If lngCD > -1 Then
                 txtSiire.Text = lngCD.ToString
             End If
@@ -391,10 +391,10 @@ Partial Public Class frmH0322WS
 
     Private Sub txtTanto_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTanto.KeyDown
         Dim lngCD As Long
-        Dim intI As Integer = 14
+        Dim intMaster As Integer = 14
 
         If e.KeyCode = Keys.Home Then    ' Then サーチ
-            lngCD = fnc検索ByMasterGet(intI, lblTantoNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblTantoNM)
             If lngCD > -1 Then
                 txtTanto.Text = lngCD.ToString
             Else
@@ -406,9 +406,9 @@ Partial Public Class frmH0322WS
 
     Private Sub txtTanto_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTantoCD.Click, txtTanto.DoubleClick
         Dim lngCD As Long
-        Dim intI As Integer = 14
+        Dim intMaster As Integer = 14
         If txtTanto.Enabled = True Then
-            lngCD = fnc検索ByMasterGet(intI, lblTantoNM)
+            lngCD = fnc検索ByMasterGet(intMaster, lblTantoNM)
             If lngCD > -1 Then
                 txtTanto.Text = lngCD.ToString
                 txtBiko.Focus()

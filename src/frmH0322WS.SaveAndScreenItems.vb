@@ -98,7 +98,7 @@ Partial Public Class frmH0322WS
         End With
         '
         '
-        Dim lngDenp As Integer
+        Dim intH_Denp As Integer
         ' Only the 新規 branch commits or rolls back in this method. The slip insert, the JYTZM
         ' update and UpDate_KOSI all share gobjSITZ.mtrnOracle and are committed together, or
         ' rolled back together when any one fails.
@@ -106,11 +106,11 @@ Partial Public Class frmH0322WS
             Case 処理Mode.新規
                 blnParamProc = gobjSITZ.FncSITZ_Insert_Syori(False)
                 If blnParamProc = True Then
-                    lngDenp = fncCheck_CInt(txtH_Denp.Text)
+                    intH_Denp = fncCheck_CInt(txtH_Denp.Text)
                     ' An order number that is empty or 0 gives 0 here, so no order lines are
                     ' marked and only the slip insert is committed.
-                    If lngDenp > 0 Then
-                        blnParamProc = UpDateJYTZM(lngDenp, gobjSITZ.mtrnOracle)
+                    If intH_Denp > 0 Then
+                        blnParamProc = UpDateJYTZM(intH_Denp, gobjSITZ.mtrnOracle)
                         If blnParamProc = True Then
                             If gobjHttzm.UpDate_KOSI(gobjHttzm.gudtKey, 1, gobjSITZ.mtrnOracle) < 0 Then
                                 blnParamProc = False
@@ -404,21 +404,21 @@ Partial Public Class frmH0322WS
     '----------------------------------------------
     Private Sub subXml_画面定義_Read()
         Dim strXmlFile As String
-        Dim s As IO.StreamReader
+        Dim srXML As IO.StreamReader
         Dim objSerializer As System.Xml.Serialization.XmlSerializer
         '
         strXmlFile = gstrAPL_PATH & C_FILE_MyXML
         objSerializer = New System.Xml.Serialization.XmlSerializer(GetType(XmlData))
-        s = New IO.StreamReader(strXmlFile, System.Text.Encoding.Default)
+        srXML = New IO.StreamReader(strXmlFile, System.Text.Encoding.Default)
 
         Try
-            mXml画面定義 = CType(objSerializer.Deserialize(s), XmlData)
-            s.Close()
+            mXml画面定義 = CType(objSerializer.Deserialize(srXML), XmlData)
+            srXML.Close()
             subXml_to_項目Data()
             sub画面項目セット処理()
             Exit Sub
         Catch ex As Exception
-            s.Close()
+            srXML.Close()
             Dim strMsg As String
             strMsg = "運用設定情報の取得エラー" & vbNewLine & "プログラムを終了します"
             MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -552,7 +552,7 @@ Partial Public Class frmH0322WS
     End Sub
     Private Sub txtH_Denp_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtH_Denp.KeyDown
         Dim strMsg As String = ""
-        Dim intStart As Integer = 0
+        Dim intS_DATE As Integer = 0
         Dim lngCount As Integer = 0
         '
         If e.KeyCode <> Keys.Enter Then Exit Sub
@@ -566,32 +566,32 @@ Partial Public Class frmH0322WS
             Exit Sub
         End If
         '   発注データを取得
-        If fncGet_1発注伝票(intStart) Then
+        If fncGet_1発注伝票(intS_DATE) Then
             subDisp_1発注伝票()
         End If
     End Sub
 
     Private Sub txtDENP_入荷_KeyDown(sender As Object, e As KeyEventArgs) Handles txtDENP_入荷.KeyDown
-        Dim intRow As Integer = 0
+        Dim intCount As Integer = 0
         Dim strMsg As String = ""
-        Dim hdenp As Integer = 0
+        Dim intDenp As Integer = 0
         '
-        hdenp = fncCheck_CInt(txtDENP_入荷.Text)
+        intDenp = fncCheck_CInt(txtDENP_入荷.Text)
         If e.KeyCode <> Keys.Enter Then Exit Sub
         '
         If mrsMeisai.RowCount > 0 Then
             '   入荷データを取得
-            intRow = gobjHttzm.CheckSEQ(hdenp, 1)
+            intCount = gobjHttzm.CheckSEQ(intDenp, 1)
             ' CheckSEQ gives the number of matching received slips. A negative result matches no
             ' branch and nothing happens.
-            If intRow = 0 Then
+            If intCount = 0 Then
                 strMsg = "この入荷伝票番号はありません。"
                 MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtDENP_入荷.Text = ""
-            ElseIf intRow = 1 Then
-                gobjHttzm.GetJanKosu_ByDenp(hdenp, 1)
+            ElseIf intCount = 1 Then
+                gobjHttzm.GetJanKosu_ByDenp(intDenp, 1)
                 DispMrsKOSU()
-            ElseIf intRow > 1 Then
+            ElseIf intCount > 1 Then
                 strMsg = "この入荷伝票番号は複数あります。" & vbNewLine & _
                     "    入荷検索で選択して下さい。"
                 MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -95,7 +95,7 @@ Partial Public Class frmH0322WS
 #End Region
 
 #Region "検索_FrmDENP_GET_Handle"
-    Private Function fnc検索_FrmDENP_GET(ByVal genmMode As 処理Mode, ByRef intS_DATE As Integer) As Boolean
+    Private Function fnc検索_FrmDENP_GET(ByVal enmMode As 処理Mode, ByRef intS_DATE As Integer) As Boolean
         fnc検索_FrmDENP_GET = False
 
         Dim intKUBN As Integer
@@ -110,7 +110,7 @@ Partial Public Class frmH0322WS
             .gintInMode = 1 '   (in) : 1：発注伝票以外
             ' New entries search orders (33), while change and delete search entered receipts
             ' (37).
-            .gintInDenpNo = IIf(genmMode = 処理Mode.新規, 33, 37) '(in) : 33：発注検索(仕入)
+            .gintInDenpNo = IIf(enmMode = 処理Mode.新規, 33, 37) '(in) : 33：発注検索(仕入)
             .gintInIKaisya = gintIni会社 ' (in) : 標準処理会社
             .gintIn区分 = intKUBN ' (in,Optional) : 入力範囲(伝区)
             .gintIn処理日付 = 0 ' (in,Optional) : 入力範囲(処理日付)
@@ -137,7 +137,7 @@ Partial Public Class frmH0322WS
             ' 新規モード時は、発注伝票かどうかの判定をし、
             ' OKの時は、ヘッダへデータセット
             With mobjDENP_Get
-                If genmMode = 処理Mode.新規 Then
+                If enmMode = 処理Mode.新規 Then
                     ' ２．発注伝票の場合、区分は１「仕入」のみ受け入れ可能。
                     ' ・発注伝票からではないので、区分に１「仕入」以外が入力されている場合
                     '　　「発注伝票からの処理は 仕入(区分01）のみです」の

@@ -111,7 +111,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
     Private Sub subInitDB()
         Dim strMsg As String = ""
-        Dim intIni店舗 As Integer
+        Dim intMain As Integer
         Dim strPrint As String = Application.StartupPath & "\Label"
 
         '== 初期処理(ファンクション制御) ==
@@ -144,15 +144,15 @@ gstrAPL_PATH & "\clsCommDB.dll")
         ' Color and size name tables load only when their flags are False. The 91 list always
         ' loads.
         If gblnColorNameType = False Then
-            intIni店舗 = 8
-            Call subMF_Index_Get_その他名(gdtbColor, intIni店舗, Nothing)
+            intMain = 8
+            Call subMF_Index_Get_その他名(gdtbColor, intMain, Nothing)
         End If
         If gblnSizeNameType = False Then
-            intIni店舗 = 6
-            Call subMF_Index_Get_その他名(gdtbSIZE, intIni店舗, Nothing)
+            intMain = 6
+            Call subMF_Index_Get_その他名(gdtbSIZE, intMain, Nothing)
         End If
-        intIni店舗 = 91
-        Call subMF_Index_Get_その他名(gdtbS_MAIN91, intIni店舗, Nothing)
+        intMain = 91
+        Call subMF_Index_Get_その他名(gdtbS_MAIN91, intMain, Nothing)
 
         ' In ASP mode the local printer is not checked, so lblPrinter is not updated.
         If mblnModeASP = True Then
@@ -484,12 +484,12 @@ gstrAPL_PATH & "\clsCommDB.dll")
                 Call subSetFocus_KeyControl()
 
             Case 11         '伝票検索ボタン
-                Dim lngDenp As Integer = 0
-                If fnc検索_FrmDENP_GET(genmMode, lngDenp) = True Then
+                Dim intS_DATE As Integer = 0
+                If fnc検索_FrmDENP_GET(genmMode, intS_DATE) = True Then
                     ' New mode loads an order slip to copy. Change and delete load an existing
                     ' purchase slip.
                     If genmMode = 処理Mode.新規 Then
-                        If fncGet_1発注伝票(lngDenp) = True Then
+                        If fncGet_1発注伝票(intS_DATE) = True Then
                             Call subDisp_1発注伝票()
                         End If
                     Else
@@ -695,33 +695,33 @@ gstrAPL_PATH & "\clsCommDB.dll")
         ' The check is skipped while a cancel is in progress. The flag is cleared at the end
         ' either way.
         If mblnChk_Cancel = False Then
-            Dim lngTMP As Long
-            Dim bytRtn As Boolean
+            Dim lngTANTO As Long
+            Dim blnRtn As Boolean
             Dim strMsg As String
 
 
             ' CLng throws if the header text is not numeric.
-            lngTMP = CLng(CntHP.mcntHP_NAME(8))
+            lngTANTO = CLng(CntHP.mcntHP_NAME(8))
 
             gobjTanto.mintKAISYA = gintIni会社
-            gobjTanto.mlngCD = lngTMP
-            bytRtn = gobjTanto.fncTANTO_Check()
+            gobjTanto.mlngCD = lngTANTO
+            blnRtn = gobjTanto.fncTANTO_Check()
 
-            If bytRtn = False Then
+            If blnRtn = False Then
                 CntHP.mcntHP_NAME(9) = "担当者未登録"
                 mblnERR_On = True
                 Call fnc検索ByMasterGet(-14, Nothing)
             Else
                 If blnCheck = False Then
-                    Call subTANTO_OK(lngTMP)
+                    Call subTANTO_OK(lngTANTO)
                 Else
                     ' A stored password of 0 means none is required.
                     If gobjTanto.mintPassWord = 0 Then
-                        Call subTANTO_OK(lngTMP)
+                        Call subTANTO_OK(lngTANTO)
                     Else
                         Call gobjPassWord.ShowDialog()
                         If gobjTanto.mintPassWord = gobjPassWord.mintPassWord Then
-                            Call subTANTO_OK(lngTMP)
+                            Call subTANTO_OK(lngTANTO)
                         Else
                             strMsg = "パスワードが違います。担当者" &
                             "入力できません"

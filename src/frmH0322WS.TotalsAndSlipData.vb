@@ -28,17 +28,17 @@ Partial Public Class frmH0322WS
         Dim decTAX As Decimal
 
         Dim decTotalZansuu As Decimal
-        Dim lngDenpDate As Integer
+        Dim intDenpDate As Integer
         Dim i As Integer
 
-        lngDenpDate = fncCheck_CInt(txtDDate.Text)
+        intDenpDate = fncCheck_CInt(txtDDate.Text)
 
         Call subClearT(gudtGoukei)
 
         ' The last grid row is never totalled. gudtMeisai is 1-based, so grid row n maps to
         ' gudtMeisai(n + 1).
-        For lngCntr As Integer = 0 To mrsMeisai.RowCount - 2
-            i = lngCntr + 1
+        For intMRow As Integer = 0 To mrsMeisai.RowCount - 2
+            i = intMRow + 1
             With gudtMeisai(i)
                 If .intchkDelete = 0 Then
 
@@ -49,7 +49,7 @@ Partial Public Class frmH0322WS
                     decTUKEI = decTUKEI + .decUKEI
                     decTUKEIS = decTUKEIS + .decUKEIS
                     decTUKEIN = decTUKEIN + .decUKEIN
-                    decTotalZansuu = decTotalZansuu + CDec(mrsMeisai.Item(lngCntr, "ZANSUU").Value)
+                    decTotalZansuu = decTotalZansuu + CDec(mrsMeisai.Item(intMRow, "ZANSUU").Value)
 
 
                     Select Case .intTAXKUBN
@@ -72,7 +72,7 @@ Partial Public Class frmH0322WS
             End With
         Next
 
-        decTotal = fncGet税込額(gudtGoukei.decSZEI_TAISYO_D, gintTAXCOMP, 0, lngDenpDate)
+        decTotal = fncGet税込額(gudtGoukei.decSZEI_TAISYO_D, gintTAXCOMP, 0, intDenpDate)
 
         ' Tax is the tax-inclusive amount minus the outer-tax base. For example, if fncGet税込額
         ' turns 1,000 into 1,080, decTAX is 80.
@@ -171,33 +171,33 @@ Partial Public Class frmH0322WS
 
     End Sub
 
-    Private Sub sub表示_合計項目(ByVal mudtT As clsSITZ.ClsSITZ.Data_T)
+    Private Sub sub表示_合計項目(ByVal udtT As clsSITZ.ClsSITZ.Data_T)
         Dim decTotal As Decimal
 
         ' Unlike subTotal_ALL, this total subtracts the discount. Example: 10,000 + 800 + 500 -
         ' 300 = 11,000.
-        decTotal = mudtT.decTDKEIN + mudtT.decTAXKIN + mudtT.decSORYO - mudtT.decNEBIKI
+        decTotal = udtT.decTDKEIN + udtT.decTAXKIN + udtT.decSORYO - udtT.decNEBIKI
 
-        lblTkosu.Text = Format(mudtT.decTKOSU, "##,###,###,##0")
-        lblTDkei.Text = Format(mudtT.decTDKEIN, "##,###,###,##0")
-        lblTUkei.Text = Format(mudtT.decTUKEIN, "##,###,###,##0")
+        lblTkosu.Text = Format(udtT.decTKOSU, "##,###,###,##0")
+        lblTDkei.Text = Format(udtT.decTDKEIN, "##,###,###,##0")
+        lblTUkei.Text = Format(udtT.decTUKEIN, "##,###,###,##0")
 
         txtGoukei.Text = Format(decTotal, "##,###,###,##0")
-        txtTAX.Text = Format(mudtT.decTAXKIN, "##,###,###,##0")       '消費税合計
-        txtUnsou.Text = Format(mudtT.decSORYO, "##,###,###,##0")
+        txtTAX.Text = Format(udtT.decTAXKIN, "##,###,###,##0")       '消費税合計
+        txtUnsou.Text = Format(udtT.decSORYO, "##,###,###,##0")
     End Sub
 
 #End Region
 
     Private Function fncMake仕入Data(ByVal enmMode As 処理Mode) As Integer
         Dim intRTN As Integer
-        Dim uGyo As Integer
+        Dim intMRow As Integer
         Dim i As Integer
-        Dim uAutoData As New List(Of clsSITZ.ClsSITZ.Data_M)()
+        Dim lstAutoData As New List(Of clsSITZ.ClsSITZ.Data_M)()
         Dim intKUBN As Integer
         Dim intTENPO As Integer
         intRTN = 0
-        uGyo = 0
+        intMRow = 0
 
         intKUBN = cboKUBUN.SelectedIndex + 1
         intTENPO = fncCheck_CInt(txtTenpo.Text)
@@ -235,8 +235,8 @@ Partial Public Class frmH0322WS
             .mudtKey.intDDATE = fncCheck_CInt(txtDDate.Text)
             .mudtKey.intDENP = fncCheck_CInt(txtDenp.Text)
 
-            For uGyo = 0 To mrsMeisai.RowCount - 2
-                i = uGyo + 1
+            For intMRow = 0 To mrsMeisai.RowCount - 2
+                i = intMRow + 1
 
                 With gudtMeisai(i)
 
@@ -249,7 +249,7 @@ Partial Public Class frmH0322WS
                     .intJAN_Flag = 0                    'No002追加
 
                     ' SetUpdateHacyuInfo takes the 1-based array index, not the grid row.
-                    Call SetUpdateHacyuInfo(uGyo + 1)
+                    Call SetUpdateHacyuInfo(intMRow + 1)
 
 
                     .lngTANTO = fncCheck_CInt(txtTanto.Text)            'No.001追加
@@ -295,15 +295,15 @@ Partial Public Class frmH0322WS
             Next
 
             ReDim .mudtM(gudtMeisai.Length)
-            ReDim .mudtMB(uAutoData.Count)
+            ReDim .mudtMB(lstAutoData.Count)
 
             ' This assigns the array reference, replacing the ReDim result. Later changes to
             ' gudtMeisai are visible through mudtM.
             .mudtM = gudtMeisai
 
-            ' uAutoData is empty here, so mudtMB keeps one unused element 0 and nothing is copied.
+            ' lstAutoData is empty here, so mudtMB keeps one unused element 0 and nothing is copied.
             ' Elements from the list would start at index 1.
-            uAutoData.CopyTo(.mudtMB, 1)
+            lstAutoData.CopyTo(.mudtMB, 1)
 
         End With
 
@@ -394,7 +394,7 @@ Partial Public Class frmH0322WS
     ''' <remarks></remarks>
     Private Sub subCheckUpdateMeisaiErr()
         Dim intTENPO As Integer
-        Dim blnErr As Boolean
+        Dim blnOK As Boolean
         Dim i As Integer
         Dim intRow As Integer
 
@@ -419,28 +419,28 @@ Partial Public Class frmH0322WS
                         gobjSYOHN.mudtSYOHN(0).mintTENPO = intTENPO
                         gobjSYOHN.mudtSYOHN(0).mlngCD = .lngJAN
 
-                        blnErr = gobjSYOHN.fnc商品_get()
+                        blnOK = gobjSYOHN.fnc商品_get()
 
-                        If blnErr = True Then
+                        If blnOK = True Then
                             ' A product with a deletion date counts as not found.
                             If gobjSYOHN.mudtSYOHN(0).mintDELDATE <> 0 Then
                                 '削除されてます。
-                                blnErr = False
+                                blnOK = False
                             End If
                         End If
                     Else
-                        blnErr = True
+                        blnOK = True
                     End If
 
-                    If blnErr = True Then
+                    If blnOK = True Then
                         '部門マスタ更新
 
                         gobjBumon.mudtBUMON(0).mintKAISYA = gintIni会社
                         gobjBumon.mudtBUMON(0).mintCD = .intBUMON
 
-                        blnErr = gobjBumon.fnc部門_get()
+                        blnOK = gobjBumon.fnc部門_get()
 
-                        If blnErr = True Then
+                        If blnOK = True Then
 
                             ' Passing both lookups clears the error and colours the row.
                             .intERR = 0
@@ -685,15 +685,15 @@ Partial Public Class frmH0322WS
     Private Function CheckErrChar() As Integer
 
         Dim cutChar() As Char = {","c, "'"c}
-        Dim lngRow As Integer
+        Dim intMRow As Integer
         Dim strMsg As String
         Dim intGyo As Integer
 
         strMsg = ""
 
-        For lngRow = 0 To mrsMeisai.RowCount - 2
+        For intMRow = 0 To mrsMeisai.RowCount - 2
 
-            intGyo = lngRow + 1
+            intGyo = intMRow + 1
 
             If gudtMeisai(intGyo).strHINBAN Is Nothing Then
                 gudtMeisai(intGyo).strHINBAN = ""

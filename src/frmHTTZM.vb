@@ -51,7 +51,7 @@ Public Class frmHTTZM
 
     End Sub
 
-    Private Sub frmJanList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHTTZM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The caller reads these four values after closing, and zero means no slip was picked; F1
         ' and the exit button close without setting them.
@@ -67,7 +67,7 @@ Public Class frmHTTZM
 
     End Sub
 
-    Private Sub frmJanList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmHTTZM_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
 
         '初期処理データ表示
@@ -77,10 +77,10 @@ Public Class frmHTTZM
 
     End Sub
 
-    Private Sub frmJanList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmHTTZM_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
     End Sub
 
-    Private Sub frmJanList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmHTTZM_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Select Case e.KeyCode
 
@@ -112,8 +112,8 @@ Public Class frmHTTZM
             Call Me.Close()
         ElseIf e.ColumnIndex = DISP.Index Then
             '明細表示
-            Dim c As New frmHTTZM_Meisai
-            With c
+            Dim frmMeisai As New frmHTTZM_Meisai
+            With frmMeisai
                 .lblTenpo.Text = dgvHTTZM.CurrentRow.Cells("TENPO").Value.ToString
                 ' S_DATE is held as an eight-digit integer, so 12345678 is shown as "1234/56/78",
                 ' matching the grid column format.
@@ -122,7 +122,7 @@ Public Class frmHTTZM
                 .lblDenp.Text = dgvHTTZM.CurrentRow.Cells("DENP").Value.ToString
                 .lblHtNum.Text = dgvHTTZM.CurrentRow.Cells("HTNO").Value.ToString
             End With
-            c.ShowDialog()
+            frmMeisai.ShowDialog()
             Me.Refresh()
         End If
 

@@ -43,7 +43,7 @@ Public Class frmHTTZM_Meisai
 
     End Sub
 
-    Private Sub frmJanList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmHTTZM_Meisai_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         ' This runs on Shown, not in the constructor, so the caller can fill the public date,
         ' store and sequence labels after creating the form.
@@ -53,7 +53,7 @@ Public Class frmHTTZM_Meisai
 
 #Region " コントロールイベント "
 
-    Private Sub frmHTTZM_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmHTTZM_Meisai_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyCode
             ' KeyPreview lets F1 close the form even while the grid has focus.

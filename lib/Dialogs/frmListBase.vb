@@ -88,9 +88,9 @@ Namespace frmMASTER_GET
 
         ''' <summary>数字欄の値 (空・数字以外は 0)。</summary>
         Protected Shared Function fncNum(ByVal txt As TextBox) As Long
-            Dim lng As Long
-            Long.TryParse(txt.Text.Trim, lng)
-            Return lng
+            Dim lngValue As Long
+            Long.TryParse(txt.Text.Trim, lngValue)
+            Return lngValue
         End Function
 
         ''' <summary>SQL を :名前 のパラメータ (名前, 値 の組) で実行し一覧に出す (失敗はログと通知)。heads は列の見出し (列の順)。</summary>

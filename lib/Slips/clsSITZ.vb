@@ -387,10 +387,10 @@ Namespace clsSITZ
 
         ''' <summary>Writes the receipt SetUpdateHacyuInfo computed (intHSIKosu, intHSIENDDate, and intHSIDate/intHSIDenp
         ''' when not 0) to the order line of each line that has one (intHDenp, intHGyo).</summary>
-        Private Sub subWriteHACYU(ByVal udtM() As Data_M, ByVal intMax As Integer, ByVal blnDeleted As Boolean)
+        Private Sub subWriteHACYU(ByVal udtM() As Data_M, ByVal intMax As Integer, ByVal blnOld As Boolean)
             For i As Integer = 1 To Math.Min(intMax, udtM.Length - 1)
                 With udtM(i)
-                    If .intHDenp = 0 OrElse .intHGyo = 0 OrElse (.intchkDelete <> 0 And Not blnDeleted) Then Continue For
+                    If .intHDenp = 0 OrElse .intHGyo = 0 OrElse (.intchkDelete <> 0 And Not blnOld) Then Continue For
                     Dim prm As New List(Of Object) From {"SIKOSU", .intHSIKosu, "SIENDDATE", .intHSIENDDate}
                     mstrSQL = "UPDATE HACYU SET SIKOSU = :SIKOSU, SIENDDATE = :SIENDDATE"
                     If .intHSIDate <> 0 Then mstrSQL &= ", SIDATE = :SIDATE" : prm.AddRange(New Object() {"SIDATE", .intHSIDate})
