@@ -11,13 +11,12 @@ Partial Public Class frmH0322WS
         Dim dec移動数 As Decimal = 0
         Dim dec発注残数 As Decimal = 0
         Dim intRCNT As Integer = 0
-        Dim intfor As Integer = 0
         Dim lngJAN As Long
         Dim inti As Integer
 
 
         'まず不足サイズ等が出る行の確定
-        For inti = intfor To mrsMeisai.RowCount - 2
+        For inti = 0 To mrsMeisai.RowCount - 2
             If mrsMeisai.Rows(inti).Cells(0).Style.BackColor <> Color.Yellow Then intRCNT = intRCNT + 1
         Next
         ' Rows are counted by colour, but the cut removes rows from the bottom: the first intRCNT

@@ -316,7 +316,6 @@ Partial Public Class frmH0322WS
         Dim intKUBN As Integer
         Dim intS_DATE As Integer
         Dim intDDATE As Integer
-        Dim intRtn As Integer
 
         intKUBN = cboKUBUN.SelectedIndex + 1
         intS_DATE = fncCheck_CInt(txtSDate.Text)
@@ -334,10 +333,8 @@ Partial Public Class frmH0322WS
             .mudtKey.intSIIRE = fncCheck_CInt(txtSiire.Text)
             .mudtKey.intDDATE = IIf(blnFullKey = True, intDDATE, 0)
             .mudtKey.intDENP = fncCheck_CInt(txtDenp.Text)
-            intRtn = gobjSITZ.FncSITZ_Check_SEQ
+            fncGetDenpCount = gobjSITZ.FncSITZ_Check_SEQ
         End With
-
-        fncGetDenpCount = intRtn
     End Function
 #End Region
 
@@ -695,9 +692,8 @@ Partial Public Class frmH0322WS
                                     ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Dim currentCell As NumericUpDownCell = CType(Me.mrsMeisai.CurrentCell, NumericUpDownCell)
         Dim currentCtrl As Control
-        Dim KeyChar As Char = e.KeyChar
 
-        Select Case KeyChar
+        Select Case e.KeyChar
             ' Backspace and Enter pass even when the length limit has been reached.
             Case Microsoft.VisualBasic.ChrW(Keys.Back) ' バックスペース無条件OK
             Case Microsoft.VisualBasic.ChrW(Keys.Enter) ' エンターキー無条件OK
