@@ -233,7 +233,7 @@ Partial Public Class frmH0322WS
             ' After the fifth item row the slip is closed and a continuation slip of the same
             ' voucher starts with the next sub number. Example: 12 rows in one voucher give sub 0
             ' for rows 1–5, sub 1 for rows 6–10 and sub 2 for rows 11–12.
-            If intLnIdx > 4 Then
+            If intLnIdx >= C_MAX_FURI_COLUM Then
                 '5行超えたら、同一伝票で補足データを作成
                 If lstFuriwakeData.Count > 0 Then
                     Add_1Denp(lstFuriwakeData)
@@ -267,7 +267,7 @@ Partial Public Class frmH0322WS
         Dim drw1Denp As Furiwake
         Dim drw As Furiwake
 
-        For intColmPos = 0 To 4
+        For intColmPos = 0 To C_MAX_FURI_COLUM - 1
             'まずは集計行をゼロで初期化
             drw1Denp = lst1Denp(0)
             drw1Denp.udtColum(intColmPos).decSumHKOSU = 0

@@ -221,23 +221,23 @@ Partial Public Class frmH0322WS
     Private Sub subInit_KeyControl(bln初期化 As Boolean)
         Me.txtDENP_入荷.Text = ""
 
-        For i As Integer = 2 To 12   '0:フリガナ　1:日付 2:ＳＥＱ
+        For i As Integer = 2 To C_MAX_項目   '0:フリガナ　1:日付 2:ＳＥＱ
             ' An item is reset when its intInit is set or on a full initialise.
             If gudt項目(i).intInit > 0 Or bln初期化 Then
                 mblnChk_Cancel = True
                 Select Case i
-                    Case 2 : Me.cboKUBUN.SelectedIndex = CInt(gudt項目(i).strNewSet)
-                    Case 3 : Me.chkItaku.Checked = CBool(gudt項目(i).strNewSet)
-                    Case 4 : Me.chkPrint.Checked = CBool(gudt項目(i).strNewSet)
-                    Case 5 : If gintIni処理店舗 <> 99999 Then
+                    Case KeyCtrl.区分 : Me.cboKUBUN.SelectedIndex = CInt(gudt項目(i).strNewSet)
+                    Case KeyCtrl.委託仕入 : Me.chkItaku.Checked = CBool(gudt項目(i).strNewSet)
+                    Case KeyCtrl.伝票印刷 : Me.chkPrint.Checked = CBool(gudt項目(i).strNewSet)
+                    Case KeyCtrl.店舗 : If gintIni処理店舗 <> C_本部店舗 Then
                             mctrlKey(i).Text = gintIni処理店舗.ToString : lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni処理店舗)
                         Else
                             mctrlKey(i).Text = "" : lblTenpoNM.Text = ""
                         End If
-                    Case 6 : mctrlKey(i).Text = gudt項目(i).strNewSet : lblSiireNM.Text = "" : lblSOUGAKU.Text = ""
-                    Case 8 : mctrlKey(i).Text = glngIni担当者.ToString : lblTantoNM.Text = fncGetNM_MyTable(gdtbTANTO, glngIni担当者)
+                    Case KeyCtrl.仕入先 : mctrlKey(i).Text = gudt項目(i).strNewSet : lblSiireNM.Text = "" : lblSOUGAKU.Text = ""
+                    Case KeyCtrl.担当者 : mctrlKey(i).Text = glngIni担当者.ToString : lblTantoNM.Text = fncGetNM_MyTable(gdtbTANTO, glngIni担当者)
                     ' A zero setting leaves the date blank. Any other value puts today's date in.
-                    Case 9, 10 : If fncCheck_CInt(gudt項目(i).strNewSet) = 0 Then mctrlKey(i).Text = "" Else mctrlKey(i).Text = Format(Today, "yyyy/MM/dd")
+                    Case KeyCtrl.処理日付, KeyCtrl.伝票日付 : If fncCheck_CInt(gudt項目(i).strNewSet) = 0 Then mctrlKey(i).Text = "" Else mctrlKey(i).Text = Format(Today, "yyyy/MM/dd")
                     Case Else : mctrlKey(i).Text = gudt項目(i).strNewSet
                 End Select
             End If
@@ -250,17 +250,17 @@ Partial Public Class frmH0322WS
 
     Private Sub subSetFocus_KeyControl()        '初期位置をセット
         mblnChk_Cancel = True
-        For i As Integer = 2 To 12   '0:フリガナ　1:日付 2:ＳＥＱ
+        For i As Integer = 2 To C_MAX_項目   '0:フリガナ　1:日付 2:ＳＥＱ
             If gudt項目(i).intFocus > 0 Then
                 ' The first item marked for focus takes it. If that control is disabled, the
                 ' supplier box takes it instead.
-                If mctrlKey(i).Enabled = True Then mctrlKey(i).Focus() Else mctrlKey(6).Focus()
+                If mctrlKey(i).Enabled = True Then mctrlKey(i).Focus() Else mctrlKey(KeyCtrl.仕入先).Focus()
                 mblnChk_Cancel = False
                 Exit Sub
             End If
         Next
         ' When no item is marked, the cursor goes to item 2.
-        mctrlKey(2).Focus()
+        mctrlKey(KeyCtrl.区分).Focus()
         mblnChk_Cancel = False
     End Sub
 
@@ -269,17 +269,17 @@ Partial Public Class frmH0322WS
         Dim strMsg As String = ""
         ' Items are scanned in order, skipping 7, and the scan stops at the first empty one. An
         ' empty item 12 stops it with no message, and the master checks below then run.
-        For i = 5 To 12   '0:フリガナ　1:日付 2:ＳＥＱ
-            If i <> 7 Then
+        For i = KeyCtrl.店舗 To C_MAX_項目   '0:フリガナ　1:日付 2:ＳＥＱ
+            If i <> KeyCtrl.備考 Then
                 If mctrlKey(i).Text = "" Then
                     Select Case i
-                        Case 5 : strMsg = "店舗番号の入力がありません"
-                        Case 6 : strMsg = "仕入先の入力がありません"
-                        Case 8 : strMsg = "担当者の入力がありません"
-                        Case 9 : strMsg = "処理日の入力がありません"
-                        Case 10 : strMsg = "伝票日付の入力がありません"
-                        Case 11 : strMsg = "伝票番号の入力がありません"
-                        Case 7
+                        Case KeyCtrl.店舗 : strMsg = "店舗番号の入力がありません"
+                        Case KeyCtrl.仕入先 : strMsg = "仕入先の入力がありません"
+                        Case KeyCtrl.担当者 : strMsg = "担当者の入力がありません"
+                        Case KeyCtrl.処理日付 : strMsg = "処理日の入力がありません"
+                        Case KeyCtrl.伝票日付 : strMsg = "伝票日付の入力がありません"
+                        Case KeyCtrl.伝票番号 : strMsg = "伝票番号の入力がありません"
+                        Case KeyCtrl.備考
                         Case Else
                     End Select
                     Exit For
@@ -295,16 +295,16 @@ Partial Public Class frmH0322WS
         ' Store, supplier and person are checked in that order, and only the first unregistered
         ' one is reported.
         If fncGetNM_MyTable(gdtbTENPO, CInt(txtTenpo.Text)) = "未登録" Then
-            strMsg = "店舗番号の登録がありません" : i = 5
+            strMsg = "店舗番号の登録がありません" : i = KeyCtrl.店舗
         End If
         If strMsg = "" Then
             If fncGetNM_MyTable(gdtbSIIRE, CInt(txtSiire.Text)) = "未登録" Then
-                strMsg = "仕入先の登録がありません" : i = 6
+                strMsg = "仕入先の登録がありません" : i = KeyCtrl.仕入先
             End If
         End If
         If strMsg = "" Then
             If fncGetNM_MyTable(gdtbTANTO, CInt(txtTanto.Text)) = "未登録" Then
-                strMsg = "担当者番号の登録がありません" : i = 8
+                strMsg = "担当者番号の登録がありません" : i = KeyCtrl.担当者
             End If
         End If
         If strMsg <> "" Then
@@ -313,7 +313,7 @@ Partial Public Class frmH0322WS
         End If
 
         'これらの不足項目があれば。
-        If CInt(mctrlKey(11).Text.Trim) = 0 Then Return False
+        If CInt(mctrlKey(KeyCtrl.伝票番号).Text.Trim) = 0 Then Return False
         Return True
     End Function
 

@@ -220,7 +220,7 @@ Partial Public Class frmH0322WS
         ' A read-only total ignores keys. Slot 12 is the one labeled F12 実行 in subInit_FuncPanel.
         If txtGoukei.ReadOnly Then Exit Sub
         If e.KeyCode = Keys.Enter Then
-            CntFP.cntsubFP_Focus(12)
+            CntFP.cntsubFP_Focus(F実行)
         End If
     End Sub
     ''' <summary>
@@ -289,17 +289,17 @@ Partial Public Class frmH0322WS
             .txtDDate.Tag = KeyCtrl.伝票日付                    'KeyDownイベント用
             .txtDenp.Tag = KeyCtrl.伝票番号                     'KeyDownイベント用
             .txtH_Denp.Tag = KeyCtrl.発注伝番                   'KeyDownイベント用
-            mctrlKey(2) = .cboKUBUN
-            mctrlKey(3) = .chkItaku
-            mctrlKey(4) = .chkPrint
-            mctrlKey(5) = .txtTenpo
-            mctrlKey(6) = .txtSiire
-            mctrlKey(7) = .txtBiko
-            mctrlKey(8) = .txtTanto
-            mctrlKey(9) = .txtSDate
-            mctrlKey(10) = .txtDDate
-            mctrlKey(11) = .txtDenp
-            mctrlKey(12) = .txtH_Denp
+            mctrlKey(KeyCtrl.区分) = .cboKUBUN
+            mctrlKey(KeyCtrl.委託仕入) = .chkItaku
+            mctrlKey(KeyCtrl.伝票印刷) = .chkPrint
+            mctrlKey(KeyCtrl.店舗) = .txtTenpo
+            mctrlKey(KeyCtrl.仕入先) = .txtSiire
+            mctrlKey(KeyCtrl.備考) = .txtBiko
+            mctrlKey(KeyCtrl.担当者) = .txtTanto
+            mctrlKey(KeyCtrl.処理日付) = .txtSDate
+            mctrlKey(KeyCtrl.伝票日付) = .txtDDate
+            mctrlKey(KeyCtrl.伝票番号) = .txtDenp
+            mctrlKey(KeyCtrl.発注伝番) = .txtH_Denp
         End With
     End Sub
     '----------------------------------------------
@@ -312,79 +312,79 @@ Partial Public Class frmH0322WS
             .mcntFP_Init()                                  '初期処理
             ' Only slots 0, 1, 13, 15 and 17 start enabled; the others start disabled.
             .mcntFPintF_FUNC(0) = True
-            .mcntFPintF_FUNC(1) = True
-            .mcntFPstrL_NAME(1) = "F1"
-            .mcntFPstrB_NAME(1) = "終了"
-            .mcntFPcolBColor(1) = Color.LightCoral
-            .mcntFPcolFColor(1) = Color.Black
+            .mcntFPintF_FUNC(F終了) = True
+            .mcntFPstrL_NAME(F終了) = "F1"
+            .mcntFPstrB_NAME(F終了) = "終了"
+            .mcntFPcolBColor(F終了) = Color.LightCoral
+            .mcntFPcolFColor(F終了) = Color.Black
 
-            .mcntFPintF_FUNC(3) = False
-            .mcntFPstrL_NAME(3) = "F3"
-            .mcntFPstrB_NAME(3) = "中止"
-            .mcntFPcolBColor(3) = Color.LightPink
-            .mcntFPcolFColor(3) = Color.Red
+            .mcntFPintF_FUNC(F中止) = False
+            .mcntFPstrL_NAME(F中止) = "F3"
+            .mcntFPstrB_NAME(F中止) = "中止"
+            .mcntFPcolBColor(F中止) = Color.LightPink
+            .mcntFPcolFColor(F中止) = Color.Red
 
-            .mcntFPintF_FUNC(5) = False
-            .mcntFPstrL_NAME(5) = "F5"
-            .mcntFPstrB_NAME(5) = "入荷検索"
-            .mcntFPcolBColor(5) = gcolBフリー
-            .mcntFPcolFColor(5) = gcolFフリー
+            .mcntFPintF_FUNC(Fフリー) = False
+            .mcntFPstrL_NAME(Fフリー) = "F5"
+            .mcntFPstrB_NAME(Fフリー) = "入荷検索"
+            .mcntFPcolBColor(Fフリー) = gcolBフリー
+            .mcntFPcolFColor(Fフリー) = gcolFフリー
 
-            .mcntFPintF_FUNC(6) = False
-            .mcntFPstrL_NAME(6) = "F6"
-            .mcntFPstrB_NAME(6) = "新規"
-            .mcntFPcolBColor(6) = gcolB新規
-            .mcntFPcolFColor(6) = gcolF新規
+            .mcntFPintF_FUNC(F新規) = False
+            .mcntFPstrL_NAME(F新規) = "F6"
+            .mcntFPstrB_NAME(F新規) = "新規"
+            .mcntFPcolBColor(F新規) = gcolB新規
+            .mcntFPcolFColor(F新規) = gcolF新規
 
-            .mcntFPintF_FUNC(7) = False
-            .mcntFPstrL_NAME(7) = "F7"
-            .mcntFPstrB_NAME(7) = "変更"
-            .mcntFPcolBColor(7) = gcolB変更
-            .mcntFPcolFColor(7) = gcolF変更
+            .mcntFPintF_FUNC(F変更) = False
+            .mcntFPstrL_NAME(F変更) = "F7"
+            .mcntFPstrB_NAME(F変更) = "変更"
+            .mcntFPcolBColor(F変更) = gcolB変更
+            .mcntFPcolFColor(F変更) = gcolF変更
 
-            .mcntFPintF_FUNC(8) = False
-            .mcntFPstrL_NAME(8) = "F8"
-            .mcntFPstrB_NAME(8) = "削除"
-            .mcntFPcolBColor(8) = gcolB削除
-            .mcntFPcolFColor(8) = gcolF削除
+            .mcntFPintF_FUNC(F削除) = False
+            .mcntFPstrL_NAME(F削除) = "F8"
+            .mcntFPstrB_NAME(F削除) = "削除"
+            .mcntFPcolBColor(F削除) = gcolB削除
+            .mcntFPcolFColor(F削除) = gcolF削除
 
-            .mcntFPintF_FUNC(9) = False
-            .mcntFPstrL_NAME(9) = "F9"
-            .mcntFPstrB_NAME(9) = "振分表"
-            .mcntFPcolBColor(9) = gcolB印字
-            .mcntFPcolFColor(9) = gcolF印字
+            .mcntFPintF_FUNC(F印刷) = False
+            .mcntFPstrL_NAME(F印刷) = "F9"
+            .mcntFPstrB_NAME(F印刷) = "振分表"
+            .mcntFPcolBColor(F印刷) = gcolB印字
+            .mcntFPcolFColor(F印刷) = gcolF印字
 
-            .mcntFPintF_FUNC(11) = False
-            .mcntFPstrL_NAME(11) = "F11"
-            .mcntFPstrB_NAME(11) = "検索"
-            .mcntFPcolBColor(11) = Color.LightGray
-            .mcntFPcolFColor(11) = Color.Black
+            .mcntFPintF_FUNC(F検索) = False
+            .mcntFPstrL_NAME(F検索) = "F11"
+            .mcntFPstrB_NAME(F検索) = "検索"
+            .mcntFPcolBColor(F検索) = Color.LightGray
+            .mcntFPcolFColor(F検索) = Color.Black
 
-            .mcntFPintF_FUNC(12) = False
-            .mcntFPstrL_NAME(12) = "F12"
-            .mcntFPstrB_NAME(12) = "実行"
-            .mcntFPcolBColor(12) = Color.WhiteSmoke
-            .mcntFPcolFColor(12) = Color.DarkGreen
+            .mcntFPintF_FUNC(F実行) = False
+            .mcntFPstrL_NAME(F実行) = "F12"
+            .mcntFPstrB_NAME(F実行) = "実行"
+            .mcntFPcolBColor(F実行) = Color.WhiteSmoke
+            .mcntFPcolFColor(F実行) = Color.DarkGreen
 
-            .mcntFPintF_FUNC(13) = True
-            .mcntFPstrL_NAME(13) = "F1 "
-            .mcntFPstrB_NAME(13) = "担当者"
-            .mcntFPcolBColor(13) = Color.LightGray
-            .mcntFPcolFColor(13) = Color.Black
+            .mcntFPintF_FUNC(F担当) = True
+            .mcntFPstrL_NAME(F担当) = "F1 "
+            .mcntFPstrB_NAME(F担当) = "担当者"
+            .mcntFPcolBColor(F担当) = Color.LightGray
+            .mcntFPcolFColor(F担当) = Color.Black
 
-            .mcntFPintF_FUNC(15) = True
-            .mcntFPstrL_NAME(15) = "F3 "
-            .mcntFPstrB_NAME(15) = "印刷ｸﾘｱ"
-            .mcntFPcolBColor(15) = Color.LightPink
-            .mcntFPcolFColor(15) = Color.Red
+            .mcntFPintF_FUNC(F印刷ｸﾘｱ) = True
+            .mcntFPstrL_NAME(F印刷ｸﾘｱ) = "F3 "
+            .mcntFPstrB_NAME(F印刷ｸﾘｱ) = "印刷ｸﾘｱ"
+            .mcntFPcolBColor(F印刷ｸﾘｱ) = Color.LightPink
+            .mcntFPcolFColor(F印刷ｸﾘｱ) = Color.Red
 
-            .mcntFPintF_FUNC(17) = True
-            .mcntFPstrL_NAME(17) = "F5 "
-            .mcntFPstrB_NAME(17) = "設定"
-            .mcntFPcolBColor(17) = Color.LightGray
-            .mcntFPcolFColor(17) = Color.Black
+            .mcntFPintF_FUNC(F設定) = True
+            .mcntFPstrL_NAME(F設定) = "F5 "
+            .mcntFPstrB_NAME(F設定) = "設定"
+            .mcntFPcolBColor(F設定) = Color.LightGray
+            .mcntFPcolFColor(F設定) = Color.Black
             '
-            For intI = 1 To 24
+            For intI = 1 To C_MAX_Fkey
                 blnFkeyUse(intI) = .mcntFPintF_FUNC(intI)
             Next
         End With
@@ -435,27 +435,27 @@ Partial Public Class frmH0322WS
         ' Indexes 2 to 12 must match those in sub画面項目セット処理 and subInit_HeadPanel. A new item needs
         ' the same index in all three places.
         strData = Split(mXml画面定義.Xml区分, ",")
-        sub各項目定義変換処理(strData, 2)
+        sub各項目定義変換処理(strData, KeyCtrl.区分)
         strData = Split(mXml画面定義.Xml委託仕入, ",")
-        sub各項目定義変換処理(strData, 3)
+        sub各項目定義変換処理(strData, KeyCtrl.委託仕入)
         strData = Split(mXml画面定義.Xml伝票印刷, ",")
-        sub各項目定義変換処理(strData, 4)
+        sub各項目定義変換処理(strData, KeyCtrl.伝票印刷)
         strData = Split(mXml画面定義.Xml店舗, ",")
-        sub各項目定義変換処理(strData, 5)
+        sub各項目定義変換処理(strData, KeyCtrl.店舗)
         strData = Split(mXml画面定義.Xml仕入先, ",")
-        sub各項目定義変換処理(strData, 6)
+        sub各項目定義変換処理(strData, KeyCtrl.仕入先)
         strData = Split(mXml画面定義.Xml備考, ",")
-        sub各項目定義変換処理(strData, 7)
+        sub各項目定義変換処理(strData, KeyCtrl.備考)
         strData = Split(mXml画面定義.Xml担当者, ",")
-        sub各項目定義変換処理(strData, 8)
+        sub各項目定義変換処理(strData, KeyCtrl.担当者)
         strData = Split(mXml画面定義.Xml処理日付, ",")
-        sub各項目定義変換処理(strData, 9)
+        sub各項目定義変換処理(strData, KeyCtrl.処理日付)
         strData = Split(mXml画面定義.Xml伝票日付, ",")
-        sub各項目定義変換処理(strData, 10)
+        sub各項目定義変換処理(strData, KeyCtrl.伝票日付)
         strData = Split(mXml画面定義.Xml伝票番号, ",")
-        sub各項目定義変換処理(strData, 11)
+        sub各項目定義変換処理(strData, KeyCtrl.伝票番号)
         strData = Split(mXml画面定義.Xml発注伝番, ",")
-        sub各項目定義変換処理(strData, 12)
+        sub各項目定義変換処理(strData, KeyCtrl.発注伝番)
     End Sub
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
 
@@ -479,17 +479,17 @@ Partial Public Class frmH0322WS
     '----------------------------------------------
     Private Sub sub画面項目セット処理()
         With Me
-            subSet画面項目属性(2, .lbl区分, .cboKUBUN)
-            subSet画面項目属性(3, Nothing, .chkItaku)
-            subSet画面項目属性(4, Nothing, .chkPrint)
-            subSet画面項目属性(5, .lblTenpoCD, .txtTenpo, .lblTenpoNM)
-            subSet画面項目属性(6, .lblSiireCD, .txtSiire, .lblSiireNM)
-            subSet画面項目属性(7, .lblBiko, .txtBiko)
-            subSet画面項目属性(8, .lblTantoCD, .txtTanto, .lblTantoNM)
-            subSet画面項目属性(9, .lblSDate, .txtSDate)
-            subSet画面項目属性(10, .lblDDate, .txtDDate)
-            subSet画面項目属性(11, .lblDenp, .txtDenp)
-            subSet画面項目属性(12, .lblH_Denp, .txtH_Denp)
+            subSet画面項目属性(KeyCtrl.区分, .lbl区分, .cboKUBUN)
+            subSet画面項目属性(KeyCtrl.委託仕入, Nothing, .chkItaku)
+            subSet画面項目属性(KeyCtrl.伝票印刷, Nothing, .chkPrint)
+            subSet画面項目属性(KeyCtrl.店舗, .lblTenpoCD, .txtTenpo, .lblTenpoNM)
+            subSet画面項目属性(KeyCtrl.仕入先, .lblSiireCD, .txtSiire, .lblSiireNM)
+            subSet画面項目属性(KeyCtrl.備考, .lblBiko, .txtBiko)
+            subSet画面項目属性(KeyCtrl.担当者, .lblTantoCD, .txtTanto, .lblTantoNM)
+            subSet画面項目属性(KeyCtrl.処理日付, .lblSDate, .txtSDate)
+            subSet画面項目属性(KeyCtrl.伝票日付, .lblDDate, .txtDDate)
+            subSet画面項目属性(KeyCtrl.伝票番号, .lblDenp, .txtDenp)
+            subSet画面項目属性(KeyCtrl.発注伝番, .lblH_Denp, .txtH_Denp)
         End With
     End Sub
     '
@@ -517,7 +517,7 @@ Partial Public Class frmH0322WS
                 End If
                 If Not lblコメント Is Nothing Then lblコメント.Visible = True
                 ' Only the 仕入先 item, index 6, also shows lblSOUGAKU.
-                If intI = 6 Then                                'ラベル1***サイズ変更の為
+                If intI = KeyCtrl.仕入先 Then                                'ラベル1***サイズ変更の為
                     lblSOUGAKU.Visible = True                       '総額 ラベル
                 End If
             End If

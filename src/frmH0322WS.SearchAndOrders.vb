@@ -86,7 +86,7 @@ Partial Public Class frmH0322WS
                 .txtDenp.Enabled = False
                 .CntFP.mcntFPstrMsg = " F12実行で、この伝票を削除します。"
                 .CntFP.cntsubFP_Disp(5)
-                .CntFP.cntsubFP_Focus(12)
+                .CntFP.cntsubFP_Focus(F実行)
             End With
             Exit Sub
         End If

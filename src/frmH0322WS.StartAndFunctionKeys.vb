@@ -12,11 +12,11 @@ Partial Public Class frmH0322WS
     ''' <summary>
     ''' Indexes match the function key numbers 1 to 24, and index 0 is not used.
     ''' </summary>
-    Private mblnFkeyUse(24) As Boolean
+    Private mblnFkeyUse(C_MAX_Fkey) As Boolean
     Private mblnChk_Cancel As Boolean              '他フォームｵｰﾌﾟﾝ処理での ESCキー状態
     Private mblnERR_On As Boolean                   ' Leave時のERR制御用
     Private mblnFlgUpKey As Boolean
-    Private mctrlKey(12) As Control
+    Private mctrlKey(C_MAX_項目) As Control
     Private mXml画面定義 As XmlData                  ' XMLの画面定義クラス
     Private mint総合計額 As Integer = 0              ' 修正時、既に保存されている総合計額
     Private mblnDoubleAction As Boolean = False     ' ダブルクリック、ダブルアクション防止用
@@ -180,7 +180,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
         ' 99999 means any store may be chosen. Any other value fixes the store and locks the store
         ' fields.
-        If gintIni処理店舗 <> 99999 Then
+        If gintIni処理店舗 <> C_本部店舗 Then
             txtTenpo.Text = gintIni処理店舗.ToString
             txtTenpo.Enabled = False
             lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni処理店舗)
@@ -201,7 +201,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
         Dim intCtrl As Integer
 
         ' Starts at 1 because function keys are numbered from F1.
-        For intCtrl = 1 To 24
+        For intCtrl = 1 To C_MAX_Fkey
             CntFP.mcntFPintF_FUNC(intCtrl) = mblnFkeyUse(intCtrl)
         Next intCtrl
         Call CntFP.cntsubFP_Disp(1)
@@ -238,7 +238,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
             With Me
                 .pnlKey.Enabled = True
                 ' Store fields are unlocked again only when any store may be chosen.
-                If gintIni処理店舗 = 99999 Then
+                If gintIni処理店舗 = C_本部店舗 Then
                     .txtTenpo.Enabled = True
                     .cboTenpo.Enabled = True
                 End If
@@ -255,18 +255,18 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
             End With
 
-            mblnFkeyUse(1) = True
-            mblnFkeyUse(3) = True
-            mblnFkeyUse(6) = True
-            mblnFkeyUse(7) = True
-            mblnFkeyUse(8) = True
-            mblnFkeyUse(9) = True
-            mblnFkeyUse(11) = True '伝票検索
+            mblnFkeyUse(F終了) = True
+            mblnFkeyUse(F中止) = True
+            mblnFkeyUse(F新規) = True
+            mblnFkeyUse(F変更) = True
+            mblnFkeyUse(F削除) = True
+            mblnFkeyUse(F印刷) = True
+            mblnFkeyUse(F検索) = True '伝票検索
             ' Run stays off until a slip is keyed in.
-            mblnFkeyUse(12) = False '実行
-            mblnFkeyUse(13) = True
-            mblnFkeyUse(17) = False '設定
-            mblnFkeyUse(5) = True   '空削除
+            mblnFkeyUse(F実行) = False '実行
+            mblnFkeyUse(F担当) = True
+            mblnFkeyUse(F設定) = False '設定
+            mblnFkeyUse(Fフリー) = True   '空削除
             Call subFkey_Function()
 
             If mrsMeisai.RowCount > 0 Then
@@ -341,11 +341,11 @@ gstrAPL_PATH & "\clsCommDB.dll")
         Else
             ' For back, clear and cancel, exit checking is switched off and mblnChk_Cancel is set
             ' before the key runs. Releasing (e = False) restores both.
-            If 1 = intI Or 3 = intI Or 13 = intI Then
+            If F終了 = intI Or F中止 = intI Or F担当 = intI Then
                 NnsTextBox.NnsTextBox.NnsExitCheckSh = False
                 mblnChk_Cancel = True
                 ' This branch never runs, because intI here is 1, 3 or 13.
-                If 12 = intI Then
+                If F実行 = intI Then
                     '画面以外でのF7の時の処理
 
                 End If
@@ -357,16 +357,16 @@ gstrAPL_PATH & "\clsCommDB.dll")
         Dim frmPSW As FrmPassWard.frmPassW
 
         Select Case e
-            Case 1          '戻る
+            Case F終了          '戻る
                 Call Me.Close()
-            Case 3          'クリア
+            Case F中止          'クリア
                 Call sub画面初期化(False)
                 CntFP.mcntFPstrMsg = ""
                 Call CntFP.cntsubFP_Disp(5)
                 Call subSetFocus_KeyControl()
 
 
-            Case 5
+            Case Fフリー
                 Dim frmSrch As frmHTTZM
                 frmSrch = New frmHTTZM
 
@@ -392,20 +392,20 @@ gstrAPL_PATH & "\clsCommDB.dll")
                 frmSrch.Dispose()
                 frmSrch = Nothing
 
-            Case 6
+            Case F新規
                 Call subInit_KeyControl(True)
                 genmMode = 処理Mode.新規
                 Call sub処理区分画面設定(genmMode)
                 txtDenp.Text = ""
 
                 ' Going back to new mode needs no password and turns the F5 lookup on again.
-                mblnFkeyUse(11) = True  '伝票検索Ｆ１１を有効とする
-                mblnFkeyUse(5) = True   'シークレット F5
+                mblnFkeyUse(F検索) = True  '伝票検索Ｆ１１を有効とする
+                mblnFkeyUse(Fフリー) = True   'シークレット F5
 
                 Call subFkey_Function()
                 Call subSetFocus_KeyControl()
 
-            Case 7          '伝票変更ボタン
+            Case F変更          '伝票変更ボタン
                 frmPSW = Nothing
                 If gintIni伝票変更Pass > 0 Then
                     frmPSW = New FrmPassWard.frmPassW
@@ -417,13 +417,13 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     frmPSW.DialogResult = Windows.Forms.DialogResult.Yes Then
                     genmMode = 処理Mode.変更
                     Call sub処理区分画面設定(genmMode)
-                    mblnFkeyUse(11) = True  '伝票検索Ｆ１１を有効とする
-                    mblnFkeyUse(5) = False   'シークレット F5
+                    mblnFkeyUse(F検索) = True  '伝票検索Ｆ１１を有効とする
+                    mblnFkeyUse(Fフリー) = False   'シークレット F5
                     Call subFkey_Function()
                     Call subSetFocus_KeyControl()
                 End If
                 If frmPSW IsNot Nothing Then frmPSW.Dispose()
-            Case 8          '伝票削除ボタン
+            Case F削除          '伝票削除ボタン
                 frmPSW = Nothing
                 If gintIni伝票削除Pass > 0 Then
                     frmPSW = New FrmPassWard.frmPassW
@@ -436,13 +436,13 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
                     genmMode = 処理Mode.削除
                     Call sub処理区分画面設定(genmMode)
-                    mblnFkeyUse(11) = True  '伝票検索Ｆ１１を有効とする
-                    mblnFkeyUse(5) = False   'シークレット 
+                    mblnFkeyUse(F検索) = True  '伝票検索Ｆ１１を有効とする
+                    mblnFkeyUse(Fフリー) = False   'シークレット 
                     Call subFkey_Function()
                     Call subSetFocus_KeyControl()
                 End If
                 If frmPSW IsNot Nothing Then frmPSW.Dispose()
-            Case 9
+            Case F印刷
                 Dim intType As Integer = cboKUBUN.SelectedIndex + 1
 
                 If intType > 2 Then
@@ -483,7 +483,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
                 Call subSetFocus_KeyControl()
 
-            Case 11         '伝票検索ボタン
+            Case F検索         '伝票検索ボタン
                 Dim intS_DATE As Integer = 0
                 If fnc検索_FrmDENP_GET(genmMode, intS_DATE) = True Then
                     ' New mode loads an order slip to copy. Change and delete load an existing
@@ -499,7 +499,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     End If
                 End If
 
-            Case 12         '実行（主にマスタの更新）
+            Case F実行         '実行（主にマスタの更新）
                 If mblnDoubleAction = True Then Exit Sub
 
                 ' Moving focus off the current field fires its Leave handling before the run
@@ -527,14 +527,14 @@ gstrAPL_PATH & "\clsCommDB.dll")
                 End If
                 ' The flag is cleared whether the run succeeded or not.
                 mblnDoubleAction = False
-            Case 13          '取消し(フィールドクリア)
+            Case F担当          '取消し(フィールドクリア)
                 mblnChk_Cancel = False
 
                 Call fnc検索ByMasterGet(-14, Nothing)
                 Call CntFP.cntsubFP_Disp(1)
 
                 Call subSetFocus_KeyControl()
-            Case 15
+            Case F印刷ｸﾘｱ
                 Dim intRtn As DialogResult
                 Dim strM As String
                 strM = "伝票印刷対象となっているデータを" & vbNewLine &
@@ -554,7 +554,7 @@ gstrAPL_PATH & "\clsCommDB.dll")
                     CntFP.Refresh()
                 End If
                 CntFP.cntsubFP_Disp(1)
-            Case 17          '設定
+            Case F設定          '設定
                 Dim frmSetting As frmH0322WS_設定
 
                 frmSetting = New frmH0322WS_設定
@@ -593,17 +593,17 @@ gstrAPL_PATH & "\clsCommDB.dll")
         With mXml画面定義
             ' gudt項目 entries 2 to 12 map one-to-one onto the saved XML fields. Index order must
             ' match the layout definition.
-            .Xml区分 = fncMake1Line(gudt項目(2))
-            .Xml委託仕入 = fncMake1Line(gudt項目(3))
-            .Xml伝票印刷 = fncMake1Line(gudt項目(4))
-            .Xml店舗 = fncMake1Line(gudt項目(5))
-            .Xml仕入先 = fncMake1Line(gudt項目(6))
-            .Xml備考 = fncMake1Line(gudt項目(7))
-            .Xml担当者 = fncMake1Line(gudt項目(8))
-            .Xml処理日付 = fncMake1Line(gudt項目(9))
-            .Xml伝票日付 = fncMake1Line(gudt項目(10))
-            .Xml伝票番号 = fncMake1Line(gudt項目(11))
-            .Xml発注伝番 = fncMake1Line(gudt項目(12))
+            .Xml区分 = fncMake1Line(gudt項目(KeyCtrl.区分))
+            .Xml委託仕入 = fncMake1Line(gudt項目(KeyCtrl.委託仕入))
+            .Xml伝票印刷 = fncMake1Line(gudt項目(KeyCtrl.伝票印刷))
+            .Xml店舗 = fncMake1Line(gudt項目(KeyCtrl.店舗))
+            .Xml仕入先 = fncMake1Line(gudt項目(KeyCtrl.仕入先))
+            .Xml備考 = fncMake1Line(gudt項目(KeyCtrl.備考))
+            .Xml担当者 = fncMake1Line(gudt項目(KeyCtrl.担当者))
+            .Xml処理日付 = fncMake1Line(gudt項目(KeyCtrl.処理日付))
+            .Xml伝票日付 = fncMake1Line(gudt項目(KeyCtrl.伝票日付))
+            .Xml伝票番号 = fncMake1Line(gudt項目(KeyCtrl.伝票番号))
+            .Xml発注伝番 = fncMake1Line(gudt項目(KeyCtrl.発注伝番))
         End With
 
         serXML.Serialize(swXML, mXml画面定義)
@@ -656,31 +656,31 @@ gstrAPL_PATH & "\clsCommDB.dll")
 
         Select Case enmMode
             Case 処理Mode.新規
-                mblnFkeyUse(1) = False
-                mblnFkeyUse(3) = True
-                mblnFkeyUse(5) = True
-                mblnFkeyUse(6) = False
-                mblnFkeyUse(7) = False
-                mblnFkeyUse(8) = False
-                mblnFkeyUse(9) = False
-                mblnFkeyUse(11) = False '伝票検索
-                mblnFkeyUse(12) = True '実行
-                mblnFkeyUse(13) = False
-                mblnFkeyUse(17) = False   '設定
+                mblnFkeyUse(F終了) = False
+                mblnFkeyUse(F中止) = True
+                mblnFkeyUse(Fフリー) = True
+                mblnFkeyUse(F新規) = False
+                mblnFkeyUse(F変更) = False
+                mblnFkeyUse(F削除) = False
+                mblnFkeyUse(F印刷) = False
+                mblnFkeyUse(F検索) = False '伝票検索
+                mblnFkeyUse(F実行) = True '実行
+                mblnFkeyUse(F担当) = False
+                mblnFkeyUse(F設定) = False   '設定
 
             Case 処理Mode.変更, 処理Mode.削除
 
-                mblnFkeyUse(1) = False
-                mblnFkeyUse(3) = True
-                mblnFkeyUse(5) = False
-                mblnFkeyUse(6) = False
-                mblnFkeyUse(7) = False
-                mblnFkeyUse(8) = False
-                mblnFkeyUse(9) = True
-                mblnFkeyUse(11) = False '伝票検索
-                mblnFkeyUse(12) = True '実行
-                mblnFkeyUse(13) = False
-                mblnFkeyUse(17) = False   '設定
+                mblnFkeyUse(F終了) = False
+                mblnFkeyUse(F中止) = True
+                mblnFkeyUse(Fフリー) = False
+                mblnFkeyUse(F新規) = False
+                mblnFkeyUse(F変更) = False
+                mblnFkeyUse(F削除) = False
+                mblnFkeyUse(F印刷) = True
+                mblnFkeyUse(F検索) = False '伝票検索
+                mblnFkeyUse(F実行) = True '実行
+                mblnFkeyUse(F担当) = False
+                mblnFkeyUse(F設定) = False   '設定
 
         End Select
 
