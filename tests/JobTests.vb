@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>One test for each job of the program (shared/PROJECT.md), driven as a user does.</summary>
+''' <summary>One test for each job of the program, driven as a user does.</summary>
 Public Class JobTests
     Inherits Driver
 
